@@ -673,6 +673,89 @@ Err:
 Err:
     End Sub
 
+    ''' <summary>
+    ''' Draws the read-out of the Surface Velocity or Cp vs chord view at the mouse's x: a marker
+    ''' on each surface's curve and a label with x/c and the upper- and lower-surface v/V or Cp,
+    ''' interpolated at the current A_O_A as Velocity_Draw and Pressure_Draw2 do.
+    ''' </summary>
+    Private Sub SurfaceVelocityResultsDisplay(ByRef drawingBuffer As Object)
+        Dim I, N As Integer
+        Dim X, X1, X2, V, Upper, Lower As Double
+        Dim Upper_Found, Lower_Found As Boolean
+        Dim XC, YU, YL, Base_Y As Integer
+        Dim Unit_Height As Double
+        Dim A, Name As String
+
+        Dim DBrush As Drawing.SolidBrush = New Drawing.SolidBrush(Drawing.Color.FromArgb(255, 0, 0, 255))
+        Dim DFont As Drawing.Font = New Drawing.Font("Arial", 8)
+        Dim SFormat As Drawing.StringFormat = New Drawing.StringFormat
+        SFormat.Alignment = Drawing.StringAlignment.Center
+
+        On Error GoTo Err
+        N = 2 * Foil_Data_Count(Airfoil) - 1
+        Dim Velocity(N), Value(N) As Double
+        Speed = Interpolate_1(Airfoil, "Free_Stream")
+        For I = 1 To N
+            Velocity(I) = Interpolate_2(I, Airfoil, "Velocity")
+            If mnuGraphPressure2.Checked = True Then
+                Value(I) = Interpolate_2(I, Airfoil, "Press_Coef")
+            Else
+                Value(I) = Math.Abs(Velocity(I) / Speed)
+            End If
+        Next I
+
+        ' Chord fraction about mid-chord, as the views plot Air_Foil_Profile_X / Chord.
+        X = (MouseX - Center_X) / Scale_Factor
+        ' Each panel that spans X gives a linear value; lower-surface velocities are negative.
+        For I = 1 To N - 1
+            X1 = Air_Foil_Profile_X(I, Airfoil) / Chord(Airfoil)
+            X2 = Air_Foil_Profile_X(I + 1, Airfoil) / Chord(Airfoil)
+            If (X - X1) * (X - X2) <= 0 And X1 <> X2 Then
+                V = Value(I) + (Value(I + 1) - Value(I)) * (X - X1) / (X2 - X1)
+                If Velocity(I) + Velocity(I + 1) > 0 Then
+                    Upper = V
+                    Upper_Found = True
+                Else
+                    Lower = V
+                    Lower_Found = True
+                End If
+            End If
+        Next I
+        If Not (Upper_Found And Lower_Found) Then GoTo Err
+
+        ' The same vertical scales as Velocity_Draw and Pressure_Draw2.
+        If mnuGraphPressure2.Checked = True Then
+            Name = "Cp"
+            Unit_Height = CInt(Big_Picture.Height * Press_Scale2 / 4000)
+            Base_Y = 0.825 * Big_Picture.Height
+            YU = CInt(Upper * Unit_Height) + Base_Y
+            YL = CInt(Lower * Unit_Height) + Base_Y
+        Else
+            Name = "v/V"
+            Unit_Height = CInt(Big_Picture.Height * Velocity_Scale / 4000)
+            Base_Y = CInt(Big_Picture.Height / 2)
+            YU = CInt(-(Upper - 1) * Unit_Height) + Base_Y
+            YL = CInt(-(Lower - 1) * Unit_Height) + Base_Y
+        End If
+        XC = MouseX
+
+        drawingBuffer.Graphics.FillEllipse(DBrush, New Rectangle(XC - Circle_Screen_Large / 2, YU - Circle_Screen_Large / 2, Circle_Screen_Large, Circle_Screen_Large))
+        drawingBuffer.Graphics.FillEllipse(DBrush, New Rectangle(XC - Circle_Screen_Large / 2, YL - Circle_Screen_Large / 2, Circle_Screen_Large, Circle_Screen_Large))
+
+        A = "x/c: " & FormatNumber(X + 0.5, 3) & Chr(13) & Chr(10) & "Upper " & Name & ": " & FormatNumber(Upper, 3) _
+            & Chr(13) & Chr(10) & "Lower " & Name & ": " & FormatNumber(Lower, 3)
+
+        ' The label sits above the higher of the two markers.
+        DBrush.Color = Drawing.Color.FromArgb(255, 0, 0, 0)
+        Dim RectF As Rectangle = New Rectangle(XC - 60, Math.Min(YU, YL) - CInt(3.5 * DFont.GetHeight), 120, 3 * DFont.GetHeight)
+        drawingBuffer.Graphics.DrawString(A, DFont, DBrush, RectF, SFormat)
+
+Err:
+        DBrush.Dispose()
+        DFont.Dispose()
+        SFormat.Dispose()
+    End Sub
+
 #End Region
 
 

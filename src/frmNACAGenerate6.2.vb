@@ -494,6 +494,15 @@ ErrorHandler:
 ErrorHandler:
         Exit Sub
     End Sub
+    Private Sub NACA67A_Checked(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles NACA67A.Click
+        On Error GoTo ErrorHandler
+        Call Read_Data_File()
+        Call Calculate()
+        Exit Sub
+
+ErrorHandler:
+        Exit Sub
+    End Sub
     Private Sub NACA747_Checked(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles NACA747.Click
         On Error GoTo ErrorHandler
         Thickness_Bar.Enabled = False

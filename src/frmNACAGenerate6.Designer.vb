@@ -26,6 +26,7 @@ Partial Friend Class frmNACAGenerate6
         Me.Frame2 = New System.Windows.Forms.GroupBox()
         Me.NACA747 = New System.Windows.Forms.RadioButton()
         Me.NACA67 = New System.Windows.Forms.RadioButton()
+        Me.NACA67A = New System.Windows.Forms.CheckBox()
         Me.NACA66 = New System.Windows.Forms.RadioButton()
         Me.NACA65A = New System.Windows.Forms.RadioButton()
         Me.NACA65 = New System.Windows.Forms.RadioButton()
@@ -288,6 +289,7 @@ Partial Friend Class frmNACAGenerate6
         Me.Frame2.BackColor = System.Drawing.SystemColors.Control
         Me.Frame2.Controls.Add(Me.NACA747)
         Me.Frame2.Controls.Add(Me.NACA67)
+        Me.Frame2.Controls.Add(Me.NACA67A)
         Me.Frame2.Controls.Add(Me.NACA66)
         Me.Frame2.Controls.Add(Me.NACA65A)
         Me.Frame2.Controls.Add(Me.NACA65)
@@ -335,6 +337,20 @@ Partial Friend Class frmNACAGenerate6
         Me.NACA67.TabStop = True
         Me.NACA67.Text = "67-015"
         Me.NACA67.UseVisualStyleBackColor = False
+        '
+        'NACA67A
+        '
+        Me.NACA67A.BackColor = System.Drawing.SystemColors.Control
+        Me.NACA67A.Cursor = System.Windows.Forms.Cursors.Default
+        Me.NACA67A.Font = New System.Drawing.Font("Arial", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.NACA67A.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.NACA67A.Location = New System.Drawing.Point(72, 190)
+        Me.NACA67A.Name = "NACA67A"
+        Me.NACA67A.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.NACA67A.Size = New System.Drawing.Size(30, 17)
+        Me.NACA67A.TabIndex = 20
+        Me.NACA67A.Text = "A"
+        Me.NACA67A.UseVisualStyleBackColor = False
         '
         'NACA66
         '

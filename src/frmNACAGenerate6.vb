@@ -45,6 +45,7 @@ Partial Friend Class frmNACAGenerate6
     Public WithEvents Frame3 As System.Windows.Forms.GroupBox
     Public WithEvents NACA747 As System.Windows.Forms.RadioButton
     Public WithEvents NACA67 As System.Windows.Forms.RadioButton
+    Public WithEvents NACA67A As System.Windows.Forms.CheckBox
     Public WithEvents NACA66 As System.Windows.Forms.RadioButton
     Public WithEvents NACA65A As System.Windows.Forms.RadioButton
     Public WithEvents NACA65 As System.Windows.Forms.RadioButton

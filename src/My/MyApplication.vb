@@ -2,5 +2,9 @@ Namespace My
 
     Partial Friend Class MyApplication
 
+        Protected Overrides Sub OnCreateMainForm()
+            Me.MainForm = Global.Project1.Form1
+        End Sub
+
     End Class
 End Namespace
