@@ -4,7 +4,6 @@ Module Module1
     '****************************************************************************
     '*******  MACRO MODULE (Declaration Of All Variables And Procedures) ********
     '****************************************************************************
-    Public Declare Function ShellExecute Lib "shell32.dll" Alias "ShellExecuteA" (ByVal hwnd As Integer, ByVal lpOperation As String, ByVal lpFile As String, ByVal lpParameters As String, ByVal lpDirectory As String, ByVal nShowCmd As Integer) As Integer
     Const SW_SHOW As Integer = 5 ' Activates the window and displays it in its current size and position. 
     Public Const SW_SHOWNORMAL As Integer = 1 'Activates and displays the window. If the window is minimized or maximized, the system restores it to its original size and position.
 
