@@ -62,8 +62,8 @@ Partial Friend Class Form1
             B = CType(-Foil_Ave_Y * Scale_Factor, Integer) + Center_Y
             ' The tick is perpendicular to the local surface angle, and its length uses only
             ' |Gamma|. When |Gamma| is 1% of Vortex_Scale the tick is one chord long.
-            X2 = CType((Foil_Ave_X + ((System.Math.Cos(Air_Foil_Profile_Theta(Q, Airfoil) - A_O_A + Pi / 2) * 100 * Math.Abs(Gamma_End(V)) / Vortex_Scale)) * Scale_Factor), Integer) + Center_X
-            Y2 = CType(-(Foil_Ave_Y + ((System.Math.Sin(Air_Foil_Profile_Theta(Q, Airfoil) - A_O_A + Pi / 2) * 100 * Math.Abs(Gamma_End(V)) / Vortex_Scale)) * Scale_Factor), Integer) + Center_Y
+            X2 = CType((Foil_Ave_X + ((System.Math.Cos(Air_Foil_Profile_Theta(Q, Airfoil) - A_O_A + Pi / 2) * 100 * Math.Abs(Gamma_End(V)) / Vortex_Scale))) * Scale_Factor, Integer) + Center_X
+            Y2 = CType(-(Foil_Ave_Y + ((System.Math.Sin(Air_Foil_Profile_Theta(Q, Airfoil) - A_O_A + Pi / 2) * 100 * Math.Abs(Gamma_End(V)) / Vortex_Scale))) * Scale_Factor, Integer) + Center_Y
 
             RGBColorCode(Gamma_End(V), Gamma_Max, 0, Gamma_Min, Red, Blue, Green)
             Gamma_Pen.Color = Color.FromArgb(255, Red, Blue, Green)
@@ -106,8 +106,8 @@ Partial Friend Class Form1
 
         A = CType(Foil_Ave_X * Scale_Factor, Integer) + Center_X
         B = CType(-Foil_Ave_Y * Scale_Factor, Integer) + Center_Y
-        X2 = CType((Foil_Ave_X + ((System.Math.Cos(Air_Foil_Profile_Theta(Q, Airfoil) - A_O_A + Pi / 2) * 100 * Math.Abs(Gamma_End(V)) / Vortex_Scale)) * Scale_Factor), Integer) + Center_X
-        Y2 = CType(-(Foil_Ave_Y + ((System.Math.Sin(Air_Foil_Profile_Theta(Q, Airfoil) - A_O_A + Pi / 2) * 100 * Math.Abs(Gamma_End(V)) / Vortex_Scale)) * Scale_Factor), Integer) + Center_Y
+        X2 = CType((Foil_Ave_X + ((System.Math.Cos(Air_Foil_Profile_Theta(Q, Airfoil) - A_O_A + Pi / 2) * 100 * Math.Abs(Gamma_End(V)) / Vortex_Scale))) * Scale_Factor, Integer) + Center_X
+        Y2 = CType(-(Foil_Ave_Y + ((System.Math.Sin(Air_Foil_Profile_Theta(Q, Airfoil) - A_O_A + Pi / 2) * 100 * Math.Abs(Gamma_End(V)) / Vortex_Scale))) * Scale_Factor, Integer) + Center_Y
 
         RGBColorCode(Gamma_End(V), Gamma_Max, 0, Gamma_Min, Red, Blue, Green)
         Gamma_Pen.Color = Color.FromArgb(255, Red, Blue, Green)

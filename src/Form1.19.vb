@@ -544,11 +544,11 @@ err_general:
         Display()
 
         Recalculation_Flag = False
-        ' Any Airfoil value other than 1 or 2 clicks btnAirfoil3.
+        ' Any Airfoil value other than 0 or 1 clicks btnAirfoil3.
         Select Case Airfoil
-            Case 1
+            Case 0
                 btnAirfoil1.PerformClick()
-            Case 2
+            Case 1
                 btnAirfoil2.PerformClick()
             Case Else
                 btnAirfoil3.PerformClick()

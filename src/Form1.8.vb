@@ -120,7 +120,7 @@ Partial Class Form1
         Delta_Alpha = 4 * Degree
         Angle_Max = Zero_Lift(J) * Degree
         Alpha(Num_Alpha, J) = Zero_Lift(J) * Degree
-        Lift_Coef(Num_Alpha, J) = 0
+        Lift_Coef(Num_Alpha - 1, J) = 0
         k = 0
         Do While Math.Abs(Delta_Alpha) > 0.005 * Degree And k < 30
             Alpha(Num_Alpha, J) = Alpha(Num_Alpha, J) + Delta_Alpha

@@ -71,9 +71,9 @@ Partial Friend Class frmFlap
         Me.Top = Form1.Top + 20
         Me.Left = Form1.Left + 20
 
-        ' These copies are taken before BreakPoint_X and Hinge_Y are converted to chord units
-        ' below, so Cancel restores them in their stored form. Only 250 points fit in the save
-        ' arrays.
+        ' These copies are taken before Hinge_X, BreakPoint_X and Hinge_Y are converted to chord
+        ' units below, so Cancel restores them in their stored form. Only 250 points fit in the
+        ' save arrays.
         Foil_Data_Count_Save = Foil_Data_Count(Airfoil)
         Flap_Creation_Flag_Save = Flap_Creation_Flag(Airfoil)
         Hinge_X_Save = Hinge_X(Airfoil)
@@ -173,8 +173,9 @@ Partial Friend Class frmFlap
         Center_X = Form1.Big_Picture.Width / 2
         Center_Y = 0.66 * Form1.Big_Picture.Height
 
-        ' Hinge_X is stored in chord units from mid-chord, so x/c = Hinge_X / Chord + 0.5 and the
-        ' bar value is x/c × 1000.
+        ' Hinge_X is stored as x/c and is converted here to chord units from mid-chord, so x/c =
+        ' Hinge_X / Chord + 0.5 and the bar value is x/c × 1000.
+        Hinge_X(Airfoil) = (Hinge_X(Airfoil) - 0.5) * Chord(Airfoil)
         Hinge_X_Bar.Value = (Hinge_X(Airfoil) / Chord(Airfoil) + 0.5) * 1000
 
         Hinge_Xc.Text = "x/c = " & FormatNumber(Hinge_X(Airfoil) / Chord(Airfoil) + 0.5, 3)
@@ -406,7 +407,7 @@ Err_Renamed:
 		
 		Value_X = InputBox("x/c")
 		
-		If Value_X >= 0.4 And Value_X <= 0.9 And Value_X <= Hinge_X(Airfoil) Then
+		If Value_X >= 0.4 And Value_X <= 0.9 And Value_X <= Hinge_X(Airfoil) / Chord(Airfoil) + 0.5 Then
 			
 			BreakPoint_X_Bar.Value = Value_X * 1000
 			BreakPoint_Xc.Text = "front break point location: x/c = " & FormatNumber(Value_X, 3)
@@ -544,9 +545,9 @@ Err_Renamed:
 			
 		ElseIf Flap_Type(Airfoil) = 3 Then 
 			
-			' The centerline y averages the top-surface y at the hinge x with the bottom-surface y
-			' at the current Bottom_Upstream_X.
+			' The centerline y averages the top-surface and bottom-surface y at the hinge x.
 			Top_Upstream_X = Hinge_X(Airfoil)
+			Bottom_Upstream_X = Hinge_X(Airfoil)
 			
 			For Temp_index = 1 To Top_Spline_Count
 				Spline_Coef(Temp_index) = Top_Spline_Coef(Temp_index)

@@ -163,7 +163,7 @@ ErrorHandler:
         On Error GoTo ErrorHandler
 
         Dim I As Integer, nP As Integer, Top_Index As Integer, Leading_Edge_Index As Integer, Trailing_Edge_Index As Integer, Nc2 As Integer
-        Dim Ztc As Double, TeDiff As Double, lDiff As Double, Y_Shift As Double
+        Dim Ztc As Double, TeDiff As Double, lDiff As Double
 
         ErrorFlag = False
 
@@ -175,11 +175,12 @@ ErrorHandler:
         Loop
         Trailing_Edge_Index = I
 
-        ' The whole shape is shifted so the point found above sits at y = 0.
+        ' The whole shape is shifted so the point found above sits at y = 0. OK adds the shift
+        ' back.
+        LeadingEdgeDisplacement_Y = Y_Data(Trailing_Edge_Index)
         If Y_Data(Trailing_Edge_Index) <> 0.0# Then
-            Y_Shift = Y_Data(Trailing_Edge_Index)
             For I = 1 To Foil_Data_Count(Airfoil)
-                Y_Data(I) = Y_Data(I) - Y_Shift
+                Y_Data(I) = Y_Data(I) - LeadingEdgeDisplacement_Y
             Next I
         End If
 

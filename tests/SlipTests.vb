@@ -1,0 +1,152 @@
+Option Strict Off
+
+Public Class SlipTests
+    ''' <summary>Types the text into an InputBox (a plain Form under Mono) and clicks OK.</summary>
+    Private Sub TypeIn(Text As String)
+        Answer("Form", Sub(F)
+                           F.Controls.OfType(Of TextBox)().First().Text = Text
+                           F.Controls.OfType(Of Button)().First(Function(B) B.Text = "OK").PerformClick()
+                       End Sub)
+    End Sub
+
+    ''' <summary>Like Answer, but waits while a message box that the form's Load shows is open.</summary>
+    Private Sub AnswerAfterLoad(Name As String, Handler As Action(Of Form))
+        Answer(Name, Sub(F)
+                         If Application.OpenForms.Cast(Of Form).Any(Function(M) M.GetType().Name = "MessageBoxForm") Then AnswerAfterLoad(Name, Handler) Else Handler(F)
+                     End Sub)
+    End Sub
+
+    ''' <summary>Leaves constant-lift or wing mode, which would reopen its dialog on the next analysis.</summary>
+    Private Sub ReynoldsNumberMode()
+        Run(Sub()
+                MainForm.mnuConstantLift.Checked = False
+                MainForm.mnuWing.Checked = False
+                MainForm.mnuReynoldsNumber.Checked = True
+            End Sub)
+    End Sub
+
+    ''' <summary>Opens Edit > Control Surface Modeling, runs Act in it, then Cancel.</summary>
+    Private Sub InFlapDialog(Act As Action(Of frmFlap))
+        Answer("frmFlap", Sub(F)
+                              Act(CType(F, frmFlap))
+                              CType(F, frmFlap).Cancel.PerformClick()
+                          End Sub)
+        Run(Sub() MainForm.mnuFlap_Click(Nothing, EventArgs.Empty))
+    End Sub
+
+    <Fact>
+    Public Sub ConstantLiftSpeedsStayBetweenMinimumAndMaximum()
+        Start()
+        CreateNaca4()
+        Answer("frmConstantLift", Sub(F)
+                                      TypeIn("60")
+                                      CallPrivate(F, "Minimum_V_Click", F, EventArgs.Empty)
+                                      TypeIn("200")
+                                      CallPrivate(F, "Maximum_V_Click", F, EventArgs.Empty)
+                                      CType(F, frmConstantLift).UpdateCalcs.PerformClick()
+                                  End Sub)
+        Run(Sub() MainForm.mnuConstantLift_Click(Nothing, EventArgs.Empty))
+        ReynoldsNumberMode()
+        Dim Speeds = Enumerable.Range(0, Num_Alpha + 1).Select(Function(H) Free_Stream(H, Airfoil)).ToList()
+        Assert.InRange(Speeds.Min(), 59.9, 200.1)
+        Assert.InRange(Speeds.Max(), 59.9, 200.1)
+        ' The max-lift search climbs from the zero-lift angle, so the peak is well above it.
+        Assert.True(Alpha(Num_Alpha, Airfoil) / Degree > 4)
+    End Sub
+
+    <Fact>
+    Public Sub GammaTicksStandOutsideTheSection()
+        Start()
+        CreateNaca4()
+        Dim Ink As Integer = Run(Function()
+                                     MainForm.mnuGraphGamma_Click(Nothing, EventArgs.Empty)
+                                     Using Picture As New Bitmap(MainForm.Big_Picture.Width, MainForm.Big_Picture.Height)
+                                         Using G = Graphics.FromImage(Picture)
+                                             Using Buffer = BufferedGraphicsManager.Current.Allocate(G, New Rectangle(0, 0, Picture.Width, Picture.Height))
+                                                 Buffer.Graphics.Clear(Color.White)
+                                                 CallPrivate(MainForm, "Gamma_Draw", Buffer)
+                                                 Buffer.Render(G)
+                                             End Using
+                                         End Using
+                                         ' The chord line from 30% to 70% lies inside the section.
+                                         Return Enumerable.Range(Center_X - Scale_Factor \ 5, Scale_Factor * 2 \ 5).Count(Function(X) Picture.GetPixel(X, Center_Y).ToArgb() <> Color.White.ToArgb())
+                                     End Using
+                                 End Function)
+        Assert.Equal(0, Ink)
+    End Sub
+
+    <Fact>
+    Public Sub WingSimulationKeepsTheSelectedSection()
+        Start()
+        CreateNaca4()
+        AnswerAfterLoad("frmWing", Sub(F) CType(F, frmWing).UpdateCalcs.PerformClick())
+        Assert.Equal(0, Run(Function()
+                                MainForm.btnAirfoil1.PerformClick()
+                                MainForm.mnuWing_Click(Nothing, EventArgs.Empty)
+                                ReynoldsNumberMode()
+                                Return Airfoil
+                            End Function))
+    End Sub
+
+    <Fact>
+    Public Sub FlapDialogOpensWithTheHingeAtTheStoredXc()
+        Dim Shown As String = ""
+        Start()
+        CreateNaca4()
+        InFlapDialog(Sub(Dialog) Shown = Dialog.Hinge_Xc.Text)
+        Assert.Equal("x/c = 0.700", Shown)
+    End Sub
+
+    <Fact>
+    Public Sub FlapBreakPointTypedAheadOfTheHingeIsTaken()
+        Dim Shown As String = ""
+        Start()
+        CreateNaca4()
+        ' Chord 1 ft through Options > Reynolds Number.
+        Answer("frmReynoldsNumberCalculator", Sub(F)
+                                                  TypeIn("1")
+                                                  CallPrivate(F, "Airfoil_Chord_Click", F, EventArgs.Empty)
+                                                  CType(F, frmReynoldsNumberCalculator).UpdateCalcs.PerformClick()
+                                              End Sub)
+        Run(Sub() MainForm.mnuReynoldsNumber_Click(Nothing, EventArgs.Empty))
+        Assert.Equal(1.0, Chord(Airfoil))
+        TakeMessages()
+        InFlapDialog(Sub(Dialog)
+                         Dialog.Type_4.PerformClick()
+                         TypeIn("0.6")
+                         CallPrivate(Dialog, "BreakPoint_Xc_Click", Dialog, EventArgs.Empty)
+                         Shown = Dialog.BreakPoint_Xc.Text
+                     End Sub)
+        Assert.Empty(TakeMessages())
+        Assert.Equal("front break point location: x/c = 0.600", Shown)
+    End Sub
+
+    <Fact>
+    Public Sub FlapCenterlineHingeOnASymmetricSectionIsOnTheChord()
+        Dim Height As Double = 1
+        Start()
+        CreateNaca4()
+        InFlapDialog(Sub(Dialog)
+                         Dialog.Type_3.PerformClick()
+                         Height = Hinge_Y(Airfoil) / Chord(Airfoil)
+                     End Sub)
+        Assert.Equal(0, Height, 4)
+    End Sub
+
+    <Fact>
+    Public Sub MeanLineOkKeepsTheSectionHeight()
+        Start()
+        CreateNaca4()
+        ' A section lying 0.1 ft above the chord line, as one read from a file may.
+        Dim Before As Double() = Run(Function()
+                                         For I = 1 To Foil_Data_Count(Airfoil)
+                                             Air_Foil_Data_Y(I, Airfoil) += 0.1
+                                         Next
+                                         Return {Air_Foil_Data_Y(1, Airfoil), Air_Foil_Data_Y(Foil_Data_Count(Airfoil), Airfoil)}
+                                     End Function)
+        Answer("frmMeanLineMod", Sub(F) CType(F, frmMeanLineMod).UpdateCalcs.PerformClick())
+        Run(Sub() MainForm.mnuMeanLineModify_Click(Nothing, EventArgs.Empty))
+        Assert.Equal(Before(0), Air_Foil_Data_Y(1, Airfoil), 3)
+        Assert.Equal(Before(1), Air_Foil_Data_Y(Foil_Data_Count(Airfoil), Airfoil), 3)
+    End Sub
+End Class
