@@ -707,9 +707,9 @@ err_general:
         J = Len(Image_Extension_Name)
 
         I = Asc(Mid(Image_Extension_Name, J, 1))
-        ' Scans back to the last backslash (code 92). The dialog returns a full path, so one is
-        ' found: "C:\Plots\a.jpg" gives Results_Directory "C:\Plots\".
-        Do While I <> 92
+        ' Scans back to the last backslash (code 92) or "/" (code 47). The dialog returns a full
+        ' path, so one is found: "C:\Plots\a.jpg" gives Results_Directory "C:\Plots\".
+        Do While I <> 92 And I <> 47
             J = J - 1
             I = Asc(Mid(Image_Extension_Name, J, 1))
         Loop

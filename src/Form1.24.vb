@@ -35,11 +35,10 @@ On Error GoTo UIError
     Data_File(Airfoil) = CommonDialog1Save.FileName
     Big_String = Data_File(Airfoil)
     Num_Char = Len(Big_String)
-    ' Walks back from the end of the path to the last backslash (code 92). The directory kept
-    ' includes that backslash. A path with no backslash reaches position 0, and Mid$ raises an
-    ' error.
+    ' Walks back from the end of the path to the last backslash (code 92) or "/" (code 47). The
+    ' directory kept includes that separator.
     K = Asc(Mid$(Big_String, Num_Char, 1))
-    Do While K <> 92
+    Do While K <> 92 And K <> 47
         Num_Char = Num_Char - 1
         K = Asc(Mid$(Big_String, Num_Char, 1))
     Loop

@@ -47,11 +47,10 @@ Partial Friend Class Form1
         Data_File(Airfoil) = CommonDialog1Save.FileName
         Alpha_Line = Data_File(Airfoil)
         CR_Length = Len(Alpha_Line)
-        ' This walks back from the end of the path to the last backslash (ASCII 92).
-        ' Results_Directory keeps that trailing backslash. If the name has no backslash, Mid at
-        ' position 0 raises and the error handler exits.
+        ' This walks back from the end of the path to the last backslash (ASCII 92) or "/" (47).
+        ' Results_Directory keeps that trailing separator.
         Test_Character = Asc(Mid(Alpha_Line, CR_Length, 1))
-        Do Until Test_Character = 92
+        Do Until Test_Character = 92 Or Test_Character = 47
             CR_Length = CR_Length - 1
             Test_Character = Asc(Mid(Alpha_Line, CR_Length, 1))
         Loop

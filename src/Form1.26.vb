@@ -52,13 +52,13 @@ Partial Friend Class Form1
                 ' Records the chosen name before anything is written, so it stays set even if
                 ' writing fails.
                 Data_File(Airfoil) = Temp_String
-                ' Walks back from the last character to the final backslash (92). For
+                ' Walks back from the last character to the final backslash (92) or "/" (47). For
                 ' "C:\Data\a.txt", Results_Directory becomes "C:\Data\" with the trailing
                 ' backslash.
                 p = Len(Temp_String)
                 m = Asc(VB.Mid(Temp_String, p, 1))
 
-                Do Until m = 92
+                Do Until m = 92 Or m = 47
                     p = p - 1
                     m = Asc(VB.Mid(Temp_String, p, 1))
                 Loop

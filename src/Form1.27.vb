@@ -49,10 +49,10 @@ Partial Friend Class Form1
 		Data_File(Airfoil) = CommonDialog1Save.FileName
 		A_Line_Up_S = Data_File(Airfoil)
 		J = Len(A_Line_Up_S)
-		' Scans back from the end of the chosen path to the last backslash (code 92) and keeps it,
-		' so "C:\Data\foil.csv" leaves "C:\Data\" as the results folder.
+		' Scans back from the end of the chosen path to the last backslash (code 92) or "/" (47)
+		' and keeps it, so "C:\Data\foil.csv" leaves "C:\Data\" as the results folder.
 		K = Asc(Mid(A_Line_Up_S, J, 1))
-		Do Until K = 92
+		Do Until K = 92 Or K = 47
 			J = J - 1
 			K = Asc(Mid(A_Line_Up_S, J, 1))
 		Loop 
@@ -345,8 +345,8 @@ IO_Error_Handler:
 			
 			K = Len(A_Line_Up_S)
 			J = Asc(Mid(A_Line_Up_S, K, 1))
-			' Same backward scan to the last backslash, keeping it in Airfoil_Directory.
-			Do Until J = 92
+			' Same backward scan to the last backslash or "/", keeping it in Airfoil_Directory.
+			Do Until J = 92 Or J = 47
 				K = K - 1
 				J = Asc(Mid(A_Line_Up_S, K, 1))
 			Loop 

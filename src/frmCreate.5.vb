@@ -109,12 +109,12 @@ ErrorHandler:
 			S = CommonDialog1Open.FileName
 			I = Len(S)
 			K = Asc(Mid(S, I, 1))
-			Do Until K = 92
+			Do Until K = 92 Or K = 47
 				I = I - 1
 				K = Asc(Mid(S, I, 1))
 			Loop 
 			
-            ' The kept directory includes its trailing backslash.
+            ' The kept directory includes its trailing backslash or "/".
             Design_Directory = Mid(S, 1, I)
 			
 			If Data_File(Airfoil) = "" Then Exit Sub
@@ -215,7 +215,7 @@ ErrorHandler:
             S = Data_File(Airfoil)
             I = Len(S)
             Dim K As Integer = Asc(Mid(S, I, 1))
-            Do Until K = 92
+            Do Until K = 92 Or K = 47
                 I = I - 1
                 K = Asc(Mid(S, I, 1))
             Loop

@@ -74,9 +74,9 @@ Friend Class frmDXFSave
         Airfoil_Data_String = Data_File(Airfoil)
         Space_Position = Len(Airfoil_Data_String)
         Airfoil_Data_Char = Asc(Mid(Airfoil_Data_String, Space_Position, 1))
-        ' Scans back from the end of the chosen path to the last backslash (character 92), so
-        ' Airfoil_Directory keeps the folder with its trailing backslash.
-        Do Until Airfoil_Data_Char = 92
+        ' Scans back from the end of the chosen path to the last backslash (character 92) or "/"
+        ' (47), so Airfoil_Directory keeps the folder with its trailing separator.
+        Do Until Airfoil_Data_Char = 92 Or Airfoil_Data_Char = 47
             Space_Position = Space_Position - 1
             Airfoil_Data_Char = Asc(Mid(Airfoil_Data_String, Space_Position, 1))
         Loop

@@ -71,11 +71,11 @@ Partial Public Class frmDisplay
 
             FileNum = Len(FileDirNam)
 
-            ' Walks back from the end to the last character with code 92, a backslash.
-            ' Results_Directory keeps that trailing backslash, so the next dialog opens in this
+            ' Walks back from the end to the last character with code 92, a backslash, or 47, "/".
+            ' Results_Directory keeps that trailing separator, so the next dialog opens in this
             ' folder.
             Pos = Asc(Mid(FileDirNam, FileNum, 1))
-            Do Until Pos = 92
+            Do Until Pos = 92 Or Pos = 47
                 FileNum = FileNum - 1
                 Pos = Asc(Mid(FileDirNam, FileNum, 1))
             Loop

@@ -180,10 +180,10 @@ Partial Friend Class frmInput
 
             ' Update Data Directory Path
             EnteredText = Air_Foil_File_1.Text
-            ' Walks back to the last backslash, so Airfoil_Directory keeps the trailing separator:
-            ' "C:\a\b.dat" gives "C:\a\".
+            ' Walks back to the last backslash or "/", so Airfoil_Directory keeps the trailing
+            ' separator: "C:\a\b.dat" gives "C:\a\".
             I = Len(EnteredText)
-            Do While Asc(Mid(EnteredText, I, 1)) <> Asc("\")
+            Do While Asc(Mid(EnteredText, I, 1)) <> Asc("\") And Asc(Mid(EnteredText, I, 1)) <> Asc("/")
                 I = I - 1
             Loop
             Airfoil_Directory = Mid(EnteredText, 1, I)
