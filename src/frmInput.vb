@@ -789,6 +789,8 @@ Return_Point:
     End Sub
 
     Private Sub DataGridView1_Scroll(sender As Object, e As EventArgs) Handles DataGridView1.Scroll
+        ' Mono raises Scroll while InitializeComponent builds the grid, before any row is current.
+        If DataGridView1.CurrentRow Is Nothing Then Exit Sub
         DrawTheAirfoil_DataGridView_Control()
         DrawTheLocation_DataGridView_Control(DataGridView1.CurrentRow.Index + 1)
     End Sub
@@ -957,6 +959,8 @@ NonNumericData:
         On Error GoTo Err_UpdateCalcs_Click
 
         If Foil_Data_Count(Airfoil) = 0 Then
+            ' With every point deleted the airfoil from before the dialog is kept.
+            Foil_Data_Count(Airfoil) = Foil_Data_Count_Save
             Me.Close()
             Exit Sub
         End If

@@ -1,0 +1,141 @@
+Option Strict Off
+
+''' <summary>Issue 6, jobs 1 to 9: the Create, Edit and Options jobs through Form1's menus.</summary>
+Public Class CreateEditTests
+    Private Shared Function Ys() As Double()
+        Return Enumerable.Range(1, Foil_Data_Count(Airfoil)).Select(Function(I) Air_Foil_Data_Y(I, Airfoil) / Chord(Airfoil)).ToArray()
+    End Function
+
+    Private Shared Sub Begin()
+        Start()
+        TakeMessages()
+    End Sub
+
+    Private Shared Sub Scroll(F As Form, Handler As String, Value As Integer)
+        CallPrivate(F, Handler, Nothing, New ScrollEventArgs(ScrollEventType.EndScroll, Value))
+    End Sub
+
+    <Theory>
+    <InlineData(4, "NACA 2412", 0.02, 0.4)>
+    <InlineData(230, "NACA 23012", 0.0184, 0.15)>
+    Public Sub Naca4And5DigitGivesThicknessAndCamber(Type As Integer, Name As String, Camber As Double, Position As Double)
+        Begin()
+        Answer("frmNACAGenerate4", Sub(F)
+                                       Scroll(F, "MaxMean_Bar_Change", 200)
+                                       Scroll(F, "MaxMeanPos_Bar_Change", 400)
+                                       If Type = 230 Then CType(F, frmNACAGenerate4).MeanLine230.PerformClick()
+                                       CType(F, frmNACAGenerate4).UpdateCalcs.PerformClick()
+                                   End Sub)
+        Run(Sub()
+                NACA_Type = 4
+                NACA_Thickness = 12
+                MainForm.mnuNACAGenerate4_Click(Nothing, EventArgs.Empty)
+            End Sub)
+        Dim Y = Ys()
+        Assert.Equal(Name, Header(Airfoil))
+        Assert.Equal(51, Y.Length)
+        ' Point 26 is the leading edge; I and 52 - I are the two surfaces at the same station.
+        Dim Thick = Enumerable.Range(2, 24).Max(Function(I) Y(51 - I) - Y(I - 1))
+        Dim Mean = Enumerable.Range(2, 24).Select(Function(I) (Y(51 - I) + Y(I - 1)) / 2).ToArray()
+        Dim Top = Array.IndexOf(Mean, Mean.Max()) + 2
+        Assert.Equal(0.12, Thick, 2)
+        Assert.Equal(Camber, Mean.Max(), 2)
+        Assert.InRange(Air_Foil_Data_X(52 - Top, Airfoil) / Chord(Airfoil) + 0.5, Position - 0.05, Position + 0.05)
+    End Sub
+
+    <Fact>
+    Public Sub Naca63SeriesOfChosenThicknessAndDesignCl()
+        Begin()
+        Answer("frmNACAGenerate6", Sub(F)
+                                       Dim Dialog = CType(F, frmNACAGenerate6)
+                                       Dialog.NACA63.PerformClick()
+                                       Scroll(F, "Thickness_Bar_Change", 150)
+                                       Scroll(F, "Design_Lift1_Bar_Change", 400)
+                                       Dialog.UpdateCalcs.PerformClick()
+                                   End Sub)
+        Run(Sub() MainForm.mnuNACAGenerate6_Click(Nothing, EventArgs.Empty))
+        Dim Y = Ys()
+        Assert.Equal("NACA 63-415", Header(Airfoil))
+        Assert.Equal(0.15, Enumerable.Range(2, 24).Max(Function(I) Y(51 - I) - Y(I - 1)), 2)
+        ' The a = 1 mean line's camber is 0.0551 per unit design Cl.
+        Assert.Equal(0.4 * 0.0551, Enumerable.Range(2, 24).Max(Function(I) (Y(51 - I) + Y(I - 1)) / 2), 3)
+    End Sub
+
+    <Fact>
+    Public Sub OshkoshGivesAClosedSectionFromTheParameters()
+        Begin()
+        Answer("frmOshkosh", Sub(F)
+                                 Scroll(F, "Yc_Bar_Change", 500)
+                                 CType(F, frmOshkosh).UpdateCalcs.PerformClick()
+                             End Sub)
+        Run(Sub() MainForm.mnuOshkoshGenerate_Click(Nothing, EventArgs.Empty))
+        Dim N = Foil_Data_Count(Airfoil)
+        Assert.Contains("(Yc=0.0500)", Header(Airfoil))
+        Assert.True(N > 50)
+        Assert.Equal(Air_Foil_Data_X(1, Airfoil), Air_Foil_Data_X(N, Airfoil))
+        Assert.Equal(Air_Foil_Data_Y(1, Airfoil), Air_Foil_Data_Y(N, Airfoil))
+        Assert.Equal(Chord(Airfoil), Enumerable.Range(1, N).Max(Function(I) Air_Foil_Data_X(I, Airfoil)) - Enumerable.Range(1, N).Min(Function(I) Air_Foil_Data_X(I, Airfoil)), 6)
+        Assert.True(Ys().Max() > 0.05 And Ys().Min() < 0)
+    End Sub
+
+    <Fact>
+    Public Sub InverseDesignCreatesA91PointSectionAndASlopeChangesTheDesignCl()
+        Dim Count As Integer, Before As String = "", After As String = "", Design As String = ""
+        Begin()
+        Answer("frmCreate", Sub(F)
+                                Dim Dialog = CType(F, frmCreate)
+                                Dialog.Create_Button.PerformClick()
+                                Count = Foil_Data_Count(Airfoil)
+                                Dialog.mnuSymmetric_Click(Nothing, EventArgs.Empty)
+                                Before = Dialog.Lift.Text
+                                Scroll(F, "Slope_Bar_Change", Dialog.Slope_Bar.Value - 1000)
+                                Design = Dialog.Slope_Degree.Text
+                                Dialog.Create_Button.PerformClick()
+                                After = Dialog.Lift.Text
+                                Dialog.UpdateCalcs.PerformClick()
+                            End Sub)
+        Run(Sub() MainForm.mnuCreate_Click(Nothing, EventArgs.Empty))
+        Assert.Equal(91, Count)
+        Assert.Equal(91, Foil_Data_Count(Airfoil))
+        Assert.Equal("Lift Coef" & vbCrLf & "0.000", Before)
+        Assert.True(CDbl(After.Substring(11)) > 0)
+        Assert.Equal("Design Cl: 1.600", Design)
+    End Sub
+
+    <Theory>
+    <InlineData(False)>
+    <InlineData(True)>
+    Public Sub EditCoordinateDataReachesTheAirfoilOnOk(DeleteAll As Boolean)
+        Begin()
+        CreateNaca4()
+        Dim X = Enumerable.Range(1, 51).Select(Function(I) Air_Foil_Data_X(I, Airfoil) / Chord(Airfoil) + 0.5).ToList()
+        Dim Y = Ys().ToList(), Name = Header(Airfoil)
+        Answer("frmInput", Sub(F)
+                               Dim Dialog = CType(F, frmInput), Grid = Dialog.DataGridView1
+                               Dim Edit = Sub(Column As Integer, Row As Integer, Value As Double)
+                                              Grid.CurrentCell = Grid.Item(Column, Row)
+                                              Grid.CurrentCell.Value = CStr(Value)
+                                              CallPrivate(Dialog, "DataGridView1_LeaveCell", Grid, New DataGridViewCellEventArgs(Column, Row))
+                                          End Sub
+                               Grid.CurrentCell = Grid.Item(0, 5)
+                               Dialog.AddLine.PerformClick()
+                               Edit(0, 5, 0.9)
+                               Edit(1, 5, -0.01)
+                               Grid.CurrentCell = Grid.Item(0, 29)
+                               Dialog.DeleteLine.PerformClick()
+                               If DeleteAll Then Dialog.DeleteAll.PerformClick()
+                               Dialog.Airfoil_Name.Text = "Edited"
+                               Dialog.UpdateCalcs.PerformClick()
+                           End Sub)
+        Run(Sub() CallPrivate(MainForm, "mnuEditCoordinateData_Click", Nothing, EventArgs.Empty))
+        If Not DeleteAll Then
+            X.Insert(5, 0.9) : Y.Insert(5, -0.01) : X.RemoveAt(29) : Y.RemoveAt(29)
+        End If
+        Assert.Equal(51, Foil_Data_Count(Airfoil))
+        Assert.Equal(If(DeleteAll, Name, "Edited"), Header(Airfoil))
+        For I = 1 To 51
+            Assert.Equal(X(I - 1), Air_Foil_Data_X(I, Airfoil) / Chord(Airfoil) + 0.5, 6)
+            Assert.Equal(Y(I - 1), Air_Foil_Data_Y(I, Airfoil) / Chord(Airfoil), 6)
+        Next
+    End Sub
+End Class
