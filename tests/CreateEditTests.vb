@@ -138,4 +138,66 @@ Public Class CreateEditTests
             Assert.Equal(Y(I - 1), Air_Foil_Data_Y(I, Airfoil) / Chord(Airfoil), 6)
         Next
     End Sub
+
+    <Theory>
+    <InlineData("NinetyOne", 91)>
+    <InlineData("OneTwentyOne", 121)>
+    <InlineData("DoubleSurface", 101)>
+    Public Sub CoordinateSpacingRespacesTheSection(Choice As String, Count As Integer)
+        Begin()
+        CreateNaca4()
+        Dim Old = Enumerable.Range(1, 51).Select(Function(I) New PointF(Air_Foil_Data_X(I, Airfoil), Air_Foil_Data_Y(I, Airfoil))).ToArray()
+        Answer("frmCoordinateSpacing", Sub(F)
+                                           CallByName(F.Controls.Find(Choice, True)(0), "PerformClick", CallType.Method)
+                                           CType(F, frmCoordinateSpacing).UpdateCalcs.PerformClick()
+                                       End Sub)
+        Run(Sub() MainForm.mnuCoordinateSpacing_Click(Nothing, EventArgs.Empty))
+        Assert.Equal(Count, Foil_Data_Count(Airfoil))
+        Assert.Equal(Old(0).X, Air_Foil_Data_X(1, Airfoil), 5)
+        Assert.Equal(Old(50).Y, Air_Foil_Data_Y(Count, Airfoil), 5)
+        Assert.Equal(Old.Max(Function(P) P.Y) / Chord(Airfoil), Ys().Max(), 3)
+        Assert.Equal(Old.Min(Function(P) P.Y) / Chord(Airfoil), Ys().Min(), 3)
+        If Count = 101 Then
+            For I = 0 To 50
+                Assert.Equal(Old(I).X, Air_Foil_Data_X(2 * I + 1, Airfoil), 4)
+                Assert.Equal(Old(I).Y, Air_Foil_Data_Y(2 * I + 1, Airfoil), 4)
+            Next
+        End If
+    End Sub
+
+    ''' <summary>Moves, presses or releases the left mouse button over point I of the airfoil.</summary>
+    Private Shared Sub Mouse(Handler As String, Pressed As Boolean, I As Integer)
+        Dim X = Center_X + Air_Foil_Data_X(I, Airfoil) * Scale_Factor / Chord(Airfoil)
+        Dim Y = Center_Y - Air_Foil_Data_Y(I, Airfoil) * Scale_Factor / Chord(Airfoil)
+        CallPrivate(MainForm, Handler, MainForm.Big_Picture, New MouseEventArgs(If(Pressed, MouseButtons.Left, MouseButtons.None), 1, CInt(X), CInt(Y), 0))
+    End Sub
+
+    <Fact>
+    Public Sub SurfaceSmoothingChangesOnlyThePickedRangeAndUndoAndCancelRestore()
+        Begin()
+        CreateNaca4()
+        Dim Old = Ys(), Smoothed(), Undone(), Cancelled() As Double
+        Run(Sub()
+                MainForm.mnuSmooth_Click(Nothing, EventArgs.Empty)
+                Mouse("Big_Picture_MouseMove", False, 10)
+                Mouse("Big_Picture_MouseDown", True, 10)
+                Mouse("Big_Picture_MouseMove", True, 16)
+                Mouse("Big_Picture_MouseUp", True, 16)
+                MainForm.OptionButton0.PerformClick()
+                Smoothed = Ys()
+                MainForm.OptionButton1.PerformClick()
+                Undone = Ys()
+                MainForm.OptionButton0.PerformClick()
+                MainForm.OptionButton4.PerformClick()
+                Cancelled = Ys()
+            End Sub)
+        For I = 0 To 50
+            If I < 10 Or I > 14 Then Assert.Equal(Old(I), Smoothed(I), 6)
+        Next
+        Assert.True(Enumerable.Range(10, 5).Any(Function(I) Math.Abs(Old(I) - Smoothed(I)) > 0.000001))
+        Assert.Equal(Old, Undone)
+        Assert.Equal(Old, Cancelled)
+        Assert.False(Run(Function() MainForm.OptionButton0.Visible))
+        Assert.Empty(TakeMessages())
+    End Sub
 End Class
