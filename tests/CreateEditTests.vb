@@ -200,4 +200,41 @@ Public Class CreateEditTests
         Assert.False(Run(Function() MainForm.OptionButton0.Visible))
         Assert.Empty(TakeMessages())
     End Sub
+
+    ''' <summary>File > Reset, then Create > NACA 4 and 5 digit with its defaults: NACA 0012 at Re 3e6, -8 to 22 degrees.</summary>
+    Private Shared Sub ResetAndCreateNaca0012()
+        Begin()
+        Run(Sub() MainForm.mnuResetAll_Click(Nothing, EventArgs.Empty))
+        CreateNaca4()
+        TakeMessages()
+    End Sub
+
+    <Theory>
+    <InlineData(False)>
+    <InlineData(True)>
+    Public Sub InviscidAndViscousAnalysisWithCompressibility(Viscous As Boolean)
+        ResetAndCreateNaca0012()
+        Run(Sub() If Viscous Then MainForm.mnuViscous_Click(Nothing, EventArgs.Empty) Else MainForm.mnuInviscid_Click(Nothing, EventArgs.Empty))
+        ' Index 10 is 2 degrees.
+        Dim Cl = Lift_Coef(10, 0), Slope = Cl / Alpha(10, 0)
+        Assert.Equal(2, Alpha(10, 0) / Degree, 6)
+        Assert.InRange(Slope, 0.85 * 2 * Pi, 1.15 * 2 * Pi)
+        Assert.Equal(0, Lift_Coef(8, 0), 3)
+        Assert.Equal(Viscous, Drag_Coef(10, 0) > 0)
+        ' Compressibility is applied in viscous mode only. 400 ft/sec is Mach 0.36 at sea level.
+        If Not Viscous Then Return
+        Answer("frmReynoldsNumberCalculator", Sub(F)
+                                                  CType(F, frmReynoldsNumberCalculator).Velocity_Calculation.Checked = True
+                                                  Scroll(F, "Number_Bar_Change", 8000)
+                                                  CType(F, frmReynoldsNumberCalculator).UpdateCalcs.PerformClick()
+                                              End Sub)
+        Run(Sub() MainForm.mnuReynoldsNumber_Click(Nothing, EventArgs.Empty))
+        Assert.InRange(Mach, 0.35, 0.37)
+        Dim Incompressible = Lift_Coef(10, 0)
+        Run(Sub() MainForm.mnuKarmanTsien_Click(Nothing, EventArgs.Empty))
+        Dim Compressible = Lift_Coef(10, 0)
+        Run(Sub() MainForm.mnuKarmanTsien_Click(Nothing, EventArgs.Empty))
+        Assert.InRange(Compressible / Incompressible, 1.03, 1.12)
+        Assert.DoesNotContain(TakeMessages(), Function(M) M.StartsWith("Error"))
+    End Sub
 End Class
