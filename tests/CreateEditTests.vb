@@ -237,4 +237,44 @@ Public Class CreateEditTests
         Assert.InRange(Compressible / Incompressible, 1.03, 1.12)
         Assert.DoesNotContain(TakeMessages(), Function(M) M.StartsWith("Error"))
     End Sub
+
+    <Theory>
+    <InlineData("frmReynoldsNumberCalculator", "Number_Bar_Change", 500)>
+    <InlineData("frmSurfaceConditions", "Roughness_Bar_Change", 200)>
+    <InlineData("frmSurfaceConditions", "Upper_Transition_Bar_Change", 100)>
+    <InlineData("frmAngleOfAttackAdjustment", "Angle_Change_Bar_Change", 400)>
+    Public Sub ReynoldsSurfaceAndAngleDialogsChangeTheNextAnalysis(Dialog As String, Bar As String, Value As Integer)
+        ResetAndCreateNaca0012()
+        Dim Cd = Drag_Coef(10, 0), Cl = Lift_Coef(10, 0)
+        Answer(Dialog, Sub(F)
+                           Scroll(F, Bar, Value)
+                           ' -4 to 22 degrees over 13 steps of 2 degrees.
+                           If Bar = "Angle_Change_Bar_Change" Then Scroll(F, "Number_Change_Bar_Change", 13)
+                           CallByName(F, "UpdateCalcs", CallType.Get).PerformClick()
+                       End Sub)
+        Run(Sub()
+                Select Case Dialog
+                    Case "frmReynoldsNumberCalculator" : MainForm.mnuReynoldsNumber_Click(Nothing, EventArgs.Empty)
+                    Case "frmSurfaceConditions" : MainForm.mnuSurfaceCondtions_Click(Nothing, EventArgs.Empty)
+                    Case Else : MainForm.mnuAlpha_Click(Nothing, EventArgs.Empty)
+                End Select
+            End Sub)
+        Select Case Bar
+            Case "Number_Bar_Change"
+                Assert.Equal(1000000.0, Reynolds(10, 0))
+                Assert.True(Drag_Coef(10, 0) > Cd)
+            Case "Roughness_Bar_Change"
+                Assert.Equal(2.0, Roughness)
+                Assert.True(Drag_Coef(10, 0) > Cd)
+            Case "Upper_Transition_Bar_Change"
+                Assert.Equal(0.1, Upper_LaminarTurbulent_Transition)
+                Assert.NotEqual(Cd, Drag_Coef(10, 0))
+            Case Else
+                Assert.Equal(13, Num_Alpha)
+                Assert.Equal(-4, Alpha(0, 0) / Degree, 6)
+                Assert.Equal(2, Alpha(3, 0) / Degree, 6)
+                Assert.Equal(Cl, Lift_Coef(3, 0), 3)
+        End Select
+        Run(Sub() MainForm.mnuResetAll_Click(Nothing, EventArgs.Empty))
+    End Sub
 End Class
