@@ -247,6 +247,7 @@ Public Class CreateEditTests
         ResetAndCreateNaca0012()
         Dim Cd = Drag_Coef(10, 0), Cl = Lift_Coef(10, 0)
         Answer(Dialog, Sub(F)
+                           If TypeOf F Is frmReynoldsNumberCalculator Then CType(F, frmReynoldsNumberCalculator).Reynolds_Number_Calculation.Checked = True
                            Scroll(F, Bar, Value)
                            ' -4 to 22 degrees over 13 steps of 2 degrees.
                            If Bar = "Angle_Change_Bar_Change" Then Scroll(F, "Number_Change_Bar_Change", 13)
