@@ -128,8 +128,10 @@ End Module
 
 ''' <summary>Steps that several tests take through the program's menus.</summary>
 Friend Module Steps
-    ''' <summary>Create > NACA 4 and 5 digit with the dialog's values as they stand, then OK.</summary>
+    ''' <summary>File > Reset, then Create > NACA 4 and 5 digit with its defaults, then OK.</summary>
     Public Sub CreateNaca4()
+        Run(Sub() MainForm.mnuResetAll_Click(Nothing, EventArgs.Empty))
+        TakeMessages()
         Answer("frmNACAGenerate4", Sub(F) CType(F, frmNACAGenerate4).UpdateCalcs.PerformClick())
         Run(Sub() MainForm.mnuNACAGenerate4_Click(Nothing, EventArgs.Empty))
     End Sub
