@@ -2,6 +2,14 @@ Option Strict Off
 
 ''' <summary>Issue 6, jobs 1 to 9: the Create, Edit and Options jobs through Form1's menus.</summary>
 Public Class CreateEditTests
+    Implements IDisposable
+
+    ''' <summary>After each test File > Reset puts back the defaults the tests changed.</summary>
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Run(Sub() MainForm.mnuResetAll_Click(Nothing, EventArgs.Empty))
+        TakeMessages()
+    End Sub
+
     Private Shared Function Ys() As Double()
         Return Enumerable.Range(1, Foil_Data_Count(Airfoil)).Select(Function(I) Air_Foil_Data_Y(I, Airfoil) / Chord(Airfoil)).ToArray()
     End Function
@@ -276,6 +284,5 @@ Public Class CreateEditTests
                 Assert.Equal(2, Alpha(3, 0) / Degree, 6)
                 Assert.Equal(Cl, Lift_Coef(3, 0), 3)
         End Select
-        Run(Sub() MainForm.mnuResetAll_Click(Nothing, EventArgs.Empty))
     End Sub
 End Class
