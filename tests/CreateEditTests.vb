@@ -212,7 +212,6 @@ Public Class CreateEditTests
     ''' <summary>File > Reset, then Create > NACA 4 and 5 digit with its defaults: NACA 0012 at Re 3e6, -8 to 22 degrees.</summary>
     Private Shared Sub ResetAndCreateNaca0012()
         Begin()
-        Run(Sub() MainForm.mnuResetAll_Click(Nothing, EventArgs.Empty))
         CreateNaca4()
         TakeMessages()
     End Sub
