@@ -39,7 +39,7 @@ Public Class ViewToolsTests
         CallPrivate(Target, Bar & "_Change", Nothing, New ScrollEventArgs(ScrollEventType.ThumbPosition, Value))
     End Sub
 
-    <Fact(Skip:="Calculate_Wing_Lift does not come back within minutes under Mono (see report)")>
+    <Fact(Skip:="Under Mono the Wing Simulation dialog stays open after OK and mnuWing_Click never returns (see report)")>
     Public Sub WingSimulationMakesRootMacAndTipFromTheEnteredChordsAndSpan()
         Fresh()
         Answer("frmWing", Sub(F)
