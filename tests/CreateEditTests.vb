@@ -115,7 +115,7 @@ Public Class CreateEditTests
     <InlineData(True)>
     Public Sub EditCoordinateDataReachesTheAirfoilOnOk(DeleteAll As Boolean)
         Begin()
-        CreateNaca4()
+        Fresh()
         Dim X = Enumerable.Range(1, 51).Select(Function(I) Air_Foil_Data_X(I, Airfoil) / Chord(Airfoil) + 0.5).ToList()
         Dim Y = Ys().ToList(), Name = Header(Airfoil)
         Answer("frmInput", Sub(F)
@@ -153,7 +153,7 @@ Public Class CreateEditTests
     <InlineData("DoubleSurface", 101)>
     Public Sub CoordinateSpacingRespacesTheSection(Choice As String, Count As Integer)
         Begin()
-        CreateNaca4()
+        Fresh()
         Dim Old = Enumerable.Range(1, 51).Select(Function(I) New PointF(Air_Foil_Data_X(I, Airfoil), Air_Foil_Data_Y(I, Airfoil))).ToArray()
         Answer("frmCoordinateSpacing", Sub(F)
                                            CallByName(F.Controls.Find(Choice, True)(0), "PerformClick", CallType.Method)
@@ -183,7 +183,7 @@ Public Class CreateEditTests
     <Fact>
     Public Sub SurfaceSmoothingChangesOnlyThePickedRangeAndUndoAndCancelRestore()
         Begin()
-        CreateNaca4()
+        Fresh()
         Dim Old = Ys(), Smoothed(), Undone(), Cancelled() As Double
         Run(Sub()
                 MainForm.mnuSmooth_Click(Nothing, EventArgs.Empty)
@@ -209,18 +209,11 @@ Public Class CreateEditTests
         Assert.Empty(TakeMessages())
     End Sub
 
-    ''' <summary>File > Reset, then Create > NACA 4 and 5 digit with its defaults: NACA 0012 at Re 3e6, -8 to 22 degrees.</summary>
-    Private Shared Sub ResetAndCreateNaca0012()
-        Begin()
-        CreateNaca4()
-        TakeMessages()
-    End Sub
-
     <Theory>
     <InlineData(False)>
     <InlineData(True)>
     Public Sub InviscidAndViscousAnalysisWithCompressibility(Viscous As Boolean)
-        ResetAndCreateNaca0012()
+        Fresh()
         Run(Sub() If Viscous Then MainForm.mnuViscous_Click(Nothing, EventArgs.Empty) Else MainForm.mnuInviscid_Click(Nothing, EventArgs.Empty))
         ' Index 10 is 2 degrees.
         Dim Cl = Lift_Coef(10, 0), Slope = Cl / Alpha(10, 0)
@@ -251,7 +244,7 @@ Public Class CreateEditTests
     <InlineData("frmSurfaceConditions", "Upper_Transition_Bar_Change", 100)>
     <InlineData("frmAngleOfAttackAdjustment", "Angle_Change_Bar_Change", 400)>
     Public Sub ReynoldsSurfaceAndAngleDialogsChangeTheNextAnalysis(Dialog As String, Bar As String, Value As Integer)
-        ResetAndCreateNaca0012()
+        Fresh()
         Dim Cd = Drag_Coef(10, 0), Cl = Lift_Coef(10, 0)
         Answer(Dialog, Sub(F)
                            If TypeOf F Is frmReynoldsNumberCalculator Then CType(F, frmReynoldsNumberCalculator).Reynolds_Number_Calculation.Checked = True

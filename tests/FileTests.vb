@@ -63,7 +63,7 @@ Public Class FileTests
     <InlineData("mnuAirfoilSaveMixed_Click")>
     Public Sub SaveAirfoilWritesThePointsInItsOrder(Menu As String)
         Dim Dir = NewFolder(), Name = Path.Combine(Dir, "a.dat")
-        CreateNaca4()
+        Fresh()
         AnswerFile(Name)
         Run(Sub() CallPrivate(MainForm, Menu, Nothing, EventArgs.Empty))
         Dim N = Foil_Data_Count(Airfoil), C = Chord(Airfoil)
@@ -90,7 +90,7 @@ Public Class FileTests
     <InlineData("LineFormat", "AcDbLine", 1)>
     Public Sub DxfExportWritesOneEntityPerPoint(Format As String, Entity As String, Fewer As Integer)
         Dim Dir = NewFolder(), Name = Path.Combine(Dir, "a.dxf")
-        CreateNaca4()
+        Fresh()
         AnswerFile(Name)
         Answer("frmDXFSave", Sub(F)
                                  CType(CallByName(F, Format, CallType.Get), RadioButton).Checked = True
@@ -114,7 +114,7 @@ Public Class FileTests
     <InlineData("mnuFileSaveSurfaceCSV_Click", "s.csv")>
     Public Sub SaveResultsWritesTheTable(Menu As String, FileName As String)
         Dim Dir = NewFolder(), Name = Path.Combine(Dir, FileName)
-        CreateNaca4()
+        Fresh()
         AnswerFile(Name)
         Run(Sub() CallPrivate(MainForm, Menu, Nothing, EventArgs.Empty))
         ' A row per angle (alpha, lift) or per point (x/c, y/c): the lines that start with two numbers.
@@ -133,7 +133,7 @@ Public Class FileTests
     <Fact>
     Public Sub SaveImageWritesThePicture()
         Dim Dir = NewFolder(), Name = Path.Combine(Dir, "p.jpg")
-        CreateNaca4()
+        Fresh()
         AnswerFile(Name)
         Run(Sub() MainForm.mnuSaveImage_Click(Nothing, EventArgs.Empty))
         Using Picture = Image.FromFile(Name)
@@ -145,7 +145,7 @@ Public Class FileTests
     <Fact>
     Public Sub DisplaySaveImageWritesThePicture()
         Dim Dir = NewFolder(), Name = Path.Combine(Dir, "d.jpg")
-        CreateNaca4()
+        Fresh()
         Answer("frmDisplay", Sub(F)
                                  AnswerFile(Name)
                                  CType(F, frmDisplay).mnuSaveImage_Click(Nothing, EventArgs.Empty)

@@ -76,8 +76,11 @@ Friend Module Program
     End Sub
 
     Private Sub AnswerOpenForms()
-        For Each F As Form In Application.OpenForms.Cast(Of Form).ToList()
-            If Not F.Visible Then Continue For
+        Dim Open = Application.OpenForms.Cast(Of Form).Where(Function(F) F.Visible).ToList()
+        ' A dialog whose Load shows a message box is answered only once the box is gone.
+        Dim Boxes = Open.Where(Function(F) F.GetType().Name = "MessageBoxForm").ToList()
+        If Boxes.Count > 0 Then Open = Boxes
+        For Each F As Form In Open
             Dim Name As String = F.GetType().Name
             If Name = "MessageBoxForm" Then
                 Dim Field = F.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
@@ -128,10 +131,15 @@ End Module
 
 ''' <summary>Steps that several tests take through the program's menus.</summary>
 Friend Module Steps
-    ''' <summary>File > Reset, then Create > NACA 4 and 5 digit with its defaults, then OK.</summary>
-    Public Sub CreateNaca4()
+    ''' <summary>File > Reset (answered Yes), then a NACA 4-digit section in slot 1.</summary>
+    Public Sub Fresh()
         Run(Sub() MainForm.mnuResetAll_Click(Nothing, EventArgs.Empty))
+        CreateNaca4()
         TakeMessages()
+    End Sub
+
+    ''' <summary>Create > NACA 4 and 5 digit with the dialog's values as they stand, then OK.</summary>
+    Public Sub CreateNaca4()
         Answer("frmNACAGenerate4", Sub(F) CType(F, frmNACAGenerate4).UpdateCalcs.PerformClick())
         Run(Sub() MainForm.mnuNACAGenerate4_Click(Nothing, EventArgs.Empty))
     End Sub

@@ -9,13 +9,6 @@ Public Class SlipTests
                        End Sub)
     End Sub
 
-    ''' <summary>Like Answer, but waits while a message box that the form's Load shows is open.</summary>
-    Private Sub AnswerAfterLoad(Name As String, Handler As Action(Of Form))
-        Answer(Name, Sub(F)
-                         If Application.OpenForms.Cast(Of Form).Any(Function(M) M.GetType().Name = "MessageBoxForm") Then AnswerAfterLoad(Name, Handler) Else Handler(F)
-                     End Sub)
-    End Sub
-
     ''' <summary>Leaves constant-lift or wing mode, which would reopen its dialog on the next analysis.</summary>
     Private Sub ReynoldsNumberMode()
         Run(Sub()
@@ -37,7 +30,7 @@ Public Class SlipTests
     <Fact>
     Public Sub ConstantLiftSpeedsStayBetweenMinimumAndMaximum()
         Start()
-        CreateNaca4()
+        Fresh()
         Answer("frmConstantLift", Sub(F)
                                       TypeIn("60")
                                       CallPrivate(F, "Minimum_V_Click", F, EventArgs.Empty)
@@ -57,7 +50,7 @@ Public Class SlipTests
     <Fact>
     Public Sub GammaTicksStandOutsideTheSection()
         Start()
-        CreateNaca4()
+        Fresh()
         Dim Ink As Integer = Run(Function()
                                      MainForm.mnuGraphGamma_Click(Nothing, EventArgs.Empty)
                                      Using Picture As New Bitmap(MainForm.Big_Picture.Width, MainForm.Big_Picture.Height)
@@ -78,8 +71,8 @@ Public Class SlipTests
     <Fact>
     Public Sub WingSimulationKeepsTheSelectedSection()
         Start()
-        CreateNaca4()
-        AnswerAfterLoad("frmWing", Sub(F) CType(F, frmWing).UpdateCalcs.PerformClick())
+        Fresh()
+        Answer("frmWing", Sub(F) CType(F, frmWing).UpdateCalcs.PerformClick())
         Assert.Equal(0, Run(Function()
                                 MainForm.btnAirfoil1.PerformClick()
                                 MainForm.mnuWing_Click(Nothing, EventArgs.Empty)
@@ -92,7 +85,7 @@ Public Class SlipTests
     Public Sub FlapDialogOpensWithTheHingeAtTheStoredXc()
         Dim Shown As String = ""
         Start()
-        CreateNaca4()
+        Fresh()
         InFlapDialog(Sub(Dialog) Shown = Dialog.Hinge_Xc.Text)
         Assert.Equal("x/c = 0.700", Shown)
     End Sub
@@ -101,7 +94,7 @@ Public Class SlipTests
     Public Sub FlapBreakPointTypedAheadOfTheHingeIsTaken()
         Dim Shown As String = ""
         Start()
-        CreateNaca4()
+        Fresh()
         ' Chord 1 ft through Options > Reynolds Number.
         Answer("frmReynoldsNumberCalculator", Sub(F)
                                                   TypeIn("1")
@@ -125,7 +118,7 @@ Public Class SlipTests
     Public Sub FlapCenterlineHingeOnASymmetricSectionIsOnTheChord()
         Dim Height As Double = 1
         Start()
-        CreateNaca4()
+        Fresh()
         InFlapDialog(Sub(Dialog)
                          Dialog.Type_3.PerformClick()
                          Height = Hinge_Y(Airfoil) / Chord(Airfoil)
@@ -136,7 +129,7 @@ Public Class SlipTests
     <Fact>
     Public Sub MeanLineOkKeepsTheSectionHeight()
         Start()
-        CreateNaca4()
+        Fresh()
         ' A section lying 0.1 ft above the chord line, as one read from a file may.
         Dim Before As Double() = Run(Function()
                                          For I = 1 To Foil_Data_Count(Airfoil)

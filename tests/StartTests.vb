@@ -55,7 +55,7 @@ Public Class StartTests
     <Fact>
     Public Sub SurfaceVelocityReadOutDrawsAtTheMouse()
         Start()
-        CreateNaca4()
+        Fresh()
         Dim Marked As Integer = Run(Function()
                                         MainForm.mnuGraphVelocity_Click(Nothing, EventArgs.Empty)
                                         Dim Box = MainForm.Big_Picture

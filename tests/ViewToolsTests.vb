@@ -5,13 +5,6 @@ Imports System.Text.RegularExpressions
 
 ''' <summary>Issue 6, jobs 10 to 18: wing, views, charts, tables, sections, exit, print, about, registration.</summary>
 Public Class ViewToolsTests
-    ''' <summary>File > Reset (answered Yes), then a NACA 4-digit section in slot 1.</summary>
-    Private Sub Fresh()
-        Run(Sub() MainForm.mnuResetAll_Click(Nothing, EventArgs.Empty))
-        CreateNaca4()
-        TakeMessages()
-    End Sub
-
     ''' <summary>The last picture Display left (sampled pixels), so two drawings can be compared.</summary>
     Private Function Drawn() As Integer()
         Return Run(Function()
@@ -39,7 +32,7 @@ Public Class ViewToolsTests
         CallPrivate(Target, Bar & "_Change", Nothing, New ScrollEventArgs(ScrollEventType.ThumbPosition, Value))
     End Sub
 
-    <Fact(Skip:="Under Mono the Wing Simulation dialog stays open after OK and mnuWing_Click never returns (see report)")>
+    <Fact>
     Public Sub WingSimulationMakesRootMacAndTipFromTheEnteredChordsAndSpan()
         Fresh()
         Answer("frmWing", Sub(F)
