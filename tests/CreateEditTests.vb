@@ -19,10 +19,6 @@ Public Class CreateEditTests
         TakeMessages()
     End Sub
 
-    Private Shared Sub Scroll(F As Form, Handler As String, Value As Integer)
-        CallPrivate(F, Handler, Nothing, New ScrollEventArgs(ScrollEventType.EndScroll, Value))
-    End Sub
-
     <Theory>
     <InlineData(4, "NACA 2412", 0.02, 0.4)>
     <InlineData(230, "NACA 23012", 0.0184, 0.15)>

@@ -138,6 +138,11 @@ Friend Module Steps
         TakeMessages()
     End Sub
 
+    ''' <summary>Moves a dialog's scroll bar as a user would, through its own handler.</summary>
+    Public Sub Scroll(Dialog As Form, Handler As String, Value As Integer)
+        CallPrivate(Dialog, Handler, Nothing, New ScrollEventArgs(ScrollEventType.EndScroll, Value))
+    End Sub
+
     ''' <summary>Create > NACA 4 and 5 digit with the dialog's values as they stand, then OK.</summary>
     Public Sub CreateNaca4()
         Answer("frmNACAGenerate4", Sub(F) CType(F, frmNACAGenerate4).UpdateCalcs.PerformClick())

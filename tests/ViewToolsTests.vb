@@ -28,17 +28,13 @@ Public Class ViewToolsTests
         Return Picture.Count(Function(P) P <> Color.White.ToArgb())
     End Function
 
-    Private Shared Sub Scroll(Target As Object, Bar As String, Value As Integer)
-        CallPrivate(Target, Bar & "_Change", Nothing, New ScrollEventArgs(ScrollEventType.ThumbPosition, Value))
-    End Sub
-
     <Fact>
     Public Sub WingSimulationMakesRootMacAndTipFromTheEnteredChordsAndSpan()
         Fresh()
         Answer("frmWing", Sub(F)
-                              Scroll(F, "Root_Chord_Length_Bar", 4800)
-                              Scroll(F, "Tip_Chord_Length_Bar", 2400)
-                              Scroll(F, "Wing_Span_Bar", 1000)
+                              Scroll(F, "Root_Chord_Length_Bar_Change", 4800)
+                              Scroll(F, "Tip_Chord_Length_Bar_Change", 2400)
+                              Scroll(F, "Wing_Span_Bar_Change", 1000)
                               CType(F, frmWing).UpdateCalcs.PerformClick()
                           End Sub)
         Run(Sub() MainForm.mnuWing_Click(Nothing, EventArgs.Empty))
