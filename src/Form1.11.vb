@@ -112,13 +112,15 @@ Partial Friend Class Form1
         ' happen before the buffer is disposed.
         myBufferedGraphics.Render(Big_Picture.CreateGraphics)
         ' The bitmap is 10 pixels smaller each way, so the copy loses the right and bottom edges.
-        ' Every redraw replaces whatever was on the clipboard.
+        ' Every redraw replaces whatever was on the clipboard. It is also Big_Picture's Image, so
+        ' a repaint that comes after this draw shows this plot, not an older one.
         Dim bitmap As New Bitmap(Big_Picture.Width - 10, Big_Picture.Height - 10)
         My.Computer.Clipboard.Clear()
         Using g As Graphics = Graphics.FromImage(bitmap)
             myBufferedGraphics.Render(g)
             My.Computer.Clipboard.SetImage(bitmap)
         End Using
+        Big_Picture.Image = bitmap
 
         myBufferedGraphics.Dispose()
         MyBrush.Dispose()

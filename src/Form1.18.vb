@@ -407,6 +407,7 @@ Err_Handler:
                 mnuAirfoil_2.Checked = True
                 mnuAirfoil_3.Checked = False
                 btnAirfoil3.Enabled = False
+                btnAirfoil2.Enabled = True
                 btnAirfoil2.Select()
                 btnAirfoil2.PerformClick()
 

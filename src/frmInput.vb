@@ -101,6 +101,10 @@ Partial Friend Class frmInput
         'Ini grid box for fixed length and width'
         DataGridView1.RowCount = 250
 
+        ' An empty slot is saved too, so Cancel leaves it empty.
+        Header_Save = Header(Airfoil)
+        Foil_Data_Count_Save = Foil_Data_Count(Airfoil)
+
         ' With no stored points the grid shows 250 blank rows, the most points this form accepts.
         If Foil_Data_Count(Airfoil) = 0 Then
             For I = 1 To 250
@@ -108,8 +112,7 @@ Partial Friend Class frmInput
                 DataGridView1.Item(1, I - 1).Value = ""
             Next I
         Else
-            Header_Save = Header(Airfoil)
-            Foil_Data_Count_Save = Foil_Data_Count(Airfoil)
+            If Form1.mnuEditCoordinateData.Checked Then Airfoil_Name.Text = Header(Airfoil)
             For I = 1 To Foil_Data_Count(Airfoil)
                 Air_Foil_Data_X_Save(I) = Air_Foil_Data_X(I, Airfoil)
                 Air_Foil_Data_Y_Save(I) = Air_Foil_Data_Y(I, Airfoil)
@@ -677,8 +680,8 @@ Return_Point:
         X_Data(I) = 0
         Y_Data(I) = 0
         'Relays data to grid'
-        DataGridView1.Item(0, I - 1).Value = X_Data(I2)
-        DataGridView1.Item(1, I - 1).Value = Y_Data(I2)
+        DataGridView1.Item(0, I - 1).Value = FormatNumber(X_Data(I2), 6)
+        DataGridView1.Item(1, I - 1).Value = FormatNumber(Y_Data(I2), 6)
 
         'Called to display red compairive dots to blue dots'
         DrawTheLocation_DataGridView_Control(I - 1)

@@ -18,6 +18,7 @@ Friend Class frmMeanLineMod
     Private SinAngle As Double
     Private ShowPoints As Boolean
     Private Foil_Data_Count_Save As Integer
+    Private Header_Save As String
     Private Air_Foil_Data_X_Save(250) As Double
     Private Air_Foil_Data_Y_Save(250) As Double
     Private Spline_Count As Integer
@@ -47,9 +48,10 @@ Friend Class frmMeanLineMod
         ' it.
         Form1.mnuShowAirfoilPoints.Checked = False
 
-        ' This backup is what Cancel and TerminateOnError restore, including the count if
-        ' resampling changes it.
+        ' This backup, the name too, is what Cancel and TerminateOnError restore, including the
+        ' count if resampling changes it.
         Foil_Data_Count_Save = Foil_Data_Count(Airfoil)
+        Header_Save = Header(Airfoil)
         For I = 1 To Foil_Data_Count(Airfoil) ' Save airfoil data in case we cancel the modification function
             Air_Foil_Data_X_Save(I) = Air_Foil_Data_X(I, Airfoil)
             Air_Foil_Data_Y_Save(I) = Air_Foil_Data_Y(I, Airfoil)
@@ -98,13 +100,6 @@ Friend Class frmMeanLineMod
             Mod_Creation_Flag(Airfoil) = True
         End If
 
-        Call Calculate()
-
-        If ErrorFlag Then
-            TerminateOnError()
-            Exit Sub
-        End If
-
         Original_Header = Original_Name_Mod(Airfoil)
 
         If Not Six_Digit_Mod(Airfoil) Then
@@ -151,6 +146,13 @@ Friend Class frmMeanLineMod
             MeanLine3_Bar.Value = CInt(100.0# * MeanLine_Mod(3, Airfoil))
             MeanLine3.Text = FormatNumber(MeanLine_Mod(3, Airfoil), 2)
             MeanLine(3) = MeanLine_Mod(3, Airfoil)
+        End If
+
+        Call Calculate()
+
+        If ErrorFlag Then
+            TerminateOnError()
+            Exit Sub
         End If
 
         Exit Sub
@@ -998,6 +1000,7 @@ ErrorHandler:
         Form1.mnuShowAirfoilPoints.Checked = ShowPoints
         Call BlankDisplay()
         Foil_Data_Count(Airfoil) = Foil_Data_Count_Save
+        Header(Airfoil) = Header_Save
         For I = 1 To Foil_Data_Count(Airfoil)
             Air_Foil_Data_X(I, Airfoil) = Air_Foil_Data_X_Save(I)
             Air_Foil_Data_Y(I, Airfoil) = Air_Foil_Data_Y_Save(I)
@@ -1019,6 +1022,7 @@ ErrorHandler:
 
         Dim I As Integer
         Foil_Data_Count(Airfoil) = Foil_Data_Count_Save
+        Header(Airfoil) = Header_Save
         For I = 1 To Foil_Data_Count(Airfoil)
             Air_Foil_Data_X(I, Airfoil) = Air_Foil_Data_X_Save(I)
             Air_Foil_Data_Y(I, Airfoil) = Air_Foil_Data_Y_Save(I)

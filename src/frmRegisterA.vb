@@ -9,6 +9,8 @@ Friend Class frmRegisterA
 		' and CInt rounds half to even, giving 210.
 		Me.Left = CInt(Form1.Left + (Form1.Width - Me.Width) / 2)
 		frmRegister.Hide()
+		lblLicensedUser.Text = LicensedUser
+		lblLicenseType.Text = LicenseType
 		' Clears the designer's default of Registered, so no tier is preselected and Continue
 		' stays off until the user picks one.
 		RegisteredRegistration.Checked = False

@@ -108,7 +108,7 @@ Friend Class frmReynoldsNumberCalculator
             ' raise Scroll, so the Scroll handlers below do not re-enter.
             Number_Bar.Value = Reynolds(0, 0) / 2000
         Else
-            Number_Bar.Value = Free_Stream(0, 0) / 20
+            Number_Bar.Value = Free_Stream(0, 0) * 20
         End If
         Altitude_Bar.Value = MSL
         ' Chord_Length_Bar holds hundredths of an inch. A 4 ft chord gives 4 * 1200 = 4800, the

@@ -117,9 +117,11 @@ Public Class CreateEditTests
         Answer("frmInput", Sub(F)
                                Dim Dialog = CType(F, frmInput), Grid = Dialog.DataGridView1
                                Dim Edit = Sub(Column As Integer, Row As Integer, Value As Double)
+                                              ' Typed into the cell, as a user does; ending the edit raises CellEndEdit.
                                               Grid.CurrentCell = Grid.Item(Column, Row)
-                                              Grid.CurrentCell.Value = CStr(Value)
-                                              CallPrivate(Dialog, "DataGridView1_LeaveCell", Grid, New DataGridViewCellEventArgs(Column, Row))
+                                              Grid.BeginEdit(True)
+                                              Grid.EditingControl.Text = CStr(Value)
+                                              Grid.EndEdit()
                                           End Sub
                                Grid.CurrentCell = Grid.Item(0, 5)
                                Dialog.AddLine.PerformClick()
@@ -135,6 +137,7 @@ Public Class CreateEditTests
         If Not DeleteAll Then
             X.Insert(5, 0.9) : Y.Insert(5, -0.01) : X.RemoveAt(29) : Y.RemoveAt(29)
         End If
+        Assert.DoesNotContain(TakeMessages(), Function(M) M.StartsWith("Only numeric"))
         Assert.Equal(51, Foil_Data_Count(Airfoil))
         Assert.Equal(If(DeleteAll, Name, "Edited"), Header(Airfoil))
         For I = 1 To 51

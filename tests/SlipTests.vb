@@ -1,5 +1,7 @@
 Option Strict Off
 
+Imports System.Reflection
+
 Public Class SlipTests
     ''' <summary>Types the text into an InputBox (a plain Form under Mono) and clicks OK.</summary>
     Private Sub TypeIn(Text As String)
@@ -141,5 +143,94 @@ Public Class SlipTests
         Run(Sub() MainForm.mnuMeanLineModify_Click(Nothing, EventArgs.Empty))
         Assert.Equal(Before(0), Air_Foil_Data_Y(1, Airfoil), 3)
         Assert.Equal(Before(1), Air_Foil_Data_Y(Foil_Data_Count(Airfoil), Airfoil), 3)
+    End Sub
+
+    <Fact>
+    Public Sub ReynoldsSpeedBarReopensAtTheStoredSpeed()
+        Dim Bar As Integer
+        Start()
+        Fresh()
+        Answer("frmReynoldsNumberCalculator", Sub(F)
+                                                  CType(F, frmReynoldsNumberCalculator).Velocity_Calculation.Checked = True
+                                                  Scroll(F, "Number_Bar_Change", 2000)
+                                                  CType(F, frmReynoldsNumberCalculator).UpdateCalcs.PerformClick()
+                                              End Sub)
+        Run(Sub() MainForm.mnuReynoldsNumber_Click(Nothing, EventArgs.Empty))
+        Answer("frmReynoldsNumberCalculator", Sub(F)
+                                                  Bar = CType(F, frmReynoldsNumberCalculator).Number_Bar.Value
+                                                  CType(F, frmReynoldsNumberCalculator).Cancel.PerformClick()
+                                              End Sub)
+        Run(Sub() MainForm.mnuReynoldsNumber_Click(Nothing, EventArgs.Empty))
+        ' 100 ft/sec, held as ft/sec * 20.
+        Assert.Equal(2000, Bar)
+    End Sub
+
+    <Fact>
+    Public Sub Airfoil3WithSlot2EmptySelectsSlot2AndCreateFillsIt()
+        Start()
+        Fresh()
+        Assert.Equal(1, Run(Function()
+                                MainForm.mnuAirfoil_3_Click(Nothing, EventArgs.Empty)
+                                Return Airfoil
+                            End Function))
+        CreateNaca4()
+        Assert.Equal(51, Foil_Data_Count(1))
+    End Sub
+
+    <Fact>
+    Public Sub MeanLineCancelKeepsTheNameAndTheReopenedDialogAppliesWhatItShows()
+        Start()
+        Fresh()
+        Dim Name = Header(Airfoil)
+        Dim Before = Enumerable.Range(1, 51).Select(Function(I) Air_Foil_Data_Y(I, Airfoil)).ToArray()
+        ' 2 % camber at 40 % previewed, then cancelled.
+        Answer("frmMeanLineMod", Sub(F)
+                                     CType(F, frmMeanLineMod).FourDigit.PerformClick()
+                                     Scroll(F, "Design_Lift1_Bar_Change", 1200)
+                                     Scroll(F, "MeanLine1_Bar_Change", 40)
+                                     CType(F, frmMeanLineMod).Cancel.PerformClick()
+                                 End Sub)
+        Run(Sub() MainForm.mnuMeanLineModify_Click(Nothing, EventArgs.Empty))
+        Assert.Equal(Name, Header(Airfoil))
+        ' Reopened, it shows no camber, and OK applies none.
+        Answer("frmMeanLineMod", Sub(F) CType(F, frmMeanLineMod).UpdateCalcs.PerformClick())
+        Run(Sub() MainForm.mnuMeanLineModify_Click(Nothing, EventArgs.Empty))
+        For I = 1 To 51
+            Assert.Equal(Before(I - 1) / Chord(Airfoil), Air_Foil_Data_Y(I, Airfoil) / Chord(Airfoil), 3)
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub CoordinateDialogShowsAndKeepsTheSectionName()
+        Dim Shown As String = ""
+        Start()
+        Fresh()
+        Dim Name = Header(Airfoil)
+        ' The name an earlier File > Open left in the reused dialog.
+        Run(Sub() Project1.My.MyProject.Forms.frmInput.Airfoil_Name.Text = "Other")
+        Answer("frmInput", Sub(F)
+                               Shown = CType(F, frmInput).Airfoil_Name.Text
+                               CType(F, frmInput).UpdateCalcs.PerformClick()
+                           End Sub)
+        Run(Sub() CallPrivate(MainForm, "mnuEditCoordinateData_Click", Nothing, EventArgs.Empty))
+        Assert.Equal(Name, Shown)
+        Assert.Equal(Name, Header(Airfoil))
+    End Sub
+
+    <Fact>
+    Public Sub OpenCancelledOnAResetSlotLeavesItEmpty()
+        Start()
+        Fresh()
+        ' The coordinate dialog's last use held this section.
+        Answer("frmInput", Sub(F) CType(F, frmInput).Cancel.PerformClick())
+        Run(Sub() CallPrivate(MainForm, "mnuEditCoordinateData_Click", Nothing, EventArgs.Empty))
+        Run(Sub() MainForm.mnuResetAll_Click(Nothing, EventArgs.Empty))
+        Answer("DialogForm", Sub(F)
+                                 Dim Dialog = F.GetType().GetField("owner", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(F)
+                                 CType(GetType(FileDialog).GetField("cancelButton", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Dialog), Button).PerformClick()
+                             End Sub)
+        Run(Sub() CallPrivate(MainForm, "mnuFileOpen_Click", Nothing, EventArgs.Empty))
+        TakeMessages()
+        Assert.Equal(0, Foil_Data_Count(0))
     End Sub
 End Class

@@ -17,11 +17,13 @@ Public Class StartTests
     <InlineData(False, "frmRegisterA")>
     <InlineData(True, "frmRegisterD")>
     Public Sub RegisterContinueOpensTheNextStep(Pending As Boolean, NextStep As String)
-        Dim Shown As String = ""
+        Dim Shown As String = "", Licence As String = ""
         Start()
         Answer("frmRegister", Sub(F) CType(F, frmRegister).ContinueRegistration.PerformClick())
         Answer(NextStep, Sub(F)
                              Shown = F.GetType().Name
+                             ' frmRegisterA shows the current licence.
+                             If Not Pending Then Licence = CType(F, frmRegisterA).lblLicensedUser.Text & "/" & CType(F, frmRegisterA).lblLicenseType.Text
                              F.Close()
                          End Sub)
         Run(Sub()
@@ -30,6 +32,7 @@ Public Class StartTests
                 LicensePending = False
             End Sub)
         Assert.Equal(NextStep, Shown)
+        If Not Pending Then Assert.Equal(LicensedUser & "/" & LicenseType, Licence)
     End Sub
 
     <Fact>

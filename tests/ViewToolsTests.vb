@@ -268,4 +268,18 @@ Public Class ViewToolsTests
         Assert.Equal(Before, If(File.Exists(Licence), File.ReadAllText(Licence), Nothing))
         Run(Sub() LicensePending = False)
     End Sub
+
+    <Fact>
+    Public Sub PictureHoldsThePlotJustDrawnAndTheBlankAfterDelete()
+        Fresh()
+        ' A repaint after the draw shows the Cp plot, not the snapshot taken before it.
+        Assert.True(Run(Function()
+                            MainForm.mnuGraphVelocity_Click(Nothing, EventArgs.Empty)
+                            MainForm.mnuGraphPressure_Click(Nothing, EventArgs.Empty)
+                            Return MainForm.Big_Picture.Image Is Project1.My.MyProject.Computer.Clipboard.GetImage()
+                        End Function))
+        Run(Sub() MainForm.mnuDeleteAirfoil_Click(Nothing, EventArgs.Empty))
+        Assert.Equal(0, Ink(Run(Function() Pixels(MainForm.Big_Picture.Image))))
+        TakeMessages()
+    End Sub
 End Class
