@@ -1,15 +1,11 @@
 Option Strict Off
 
-Imports System.Reflection
-
 Public Class FileTests
     ''' <summary>The next file dialog gets this name typed in and its Open or Save button clicked.</summary>
     Private Shared Sub AnswerFile(Name As String)
         Answer("DialogForm", Sub(F)
-                                 Dim Dialog = F.GetType().GetField("owner", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(F)
-                                 Dim Part = Function(N As String) GetType(FileDialog).GetField(N, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Dialog)
-                                 CType(Part("fileNameComboBox"), ComboBox).Text = Name
-                                 CType(Part("openSaveButton"), Button).PerformClick()
+                                 CType(FileDialogPart(F, "fileNameComboBox"), ComboBox).Text = Name
+                                 CType(FileDialogPart(F, "openSaveButton"), Button).PerformClick()
                              End Sub)
     End Sub
 

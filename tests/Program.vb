@@ -143,6 +143,12 @@ Friend Module Steps
         CallPrivate(Dialog, Handler, Nothing, New ScrollEventArgs(ScrollEventType.EndScroll, Value))
     End Sub
 
+    ''' <summary>A part of the file dialog that Mono shows as the form F, by its field name.</summary>
+    Public Function FileDialogPart(F As Form, Name As String) As Object
+        Dim Dialog = F.GetType().GetField("owner", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(F)
+        Return GetType(FileDialog).GetField(Name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Dialog)
+    End Function
+
     ''' <summary>Create > NACA 4 and 5 digit with the dialog's values as they stand, then OK.</summary>
     Public Sub CreateNaca4()
         Answer("frmNACAGenerate4", Sub(F) CType(F, frmNACAGenerate4).UpdateCalcs.PerformClick())

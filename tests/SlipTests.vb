@@ -1,7 +1,5 @@
 Option Strict Off
 
-Imports System.Reflection
-
 Public Class SlipTests
     ''' <summary>Types the text into an InputBox (a plain Form under Mono) and clicks OK.</summary>
     Private Sub TypeIn(Text As String)
@@ -225,10 +223,7 @@ Public Class SlipTests
         Answer("frmInput", Sub(F) CType(F, frmInput).Cancel.PerformClick())
         Run(Sub() CallPrivate(MainForm, "mnuEditCoordinateData_Click", Nothing, EventArgs.Empty))
         Run(Sub() MainForm.mnuResetAll_Click(Nothing, EventArgs.Empty))
-        Answer("DialogForm", Sub(F)
-                                 Dim Dialog = F.GetType().GetField("owner", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(F)
-                                 CType(GetType(FileDialog).GetField("cancelButton", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Dialog), Button).PerformClick()
-                             End Sub)
+        Answer("DialogForm", Sub(F) CType(FileDialogPart(F, "cancelButton"), Button).PerformClick())
         Run(Sub() CallPrivate(MainForm, "mnuFileOpen_Click", Nothing, EventArgs.Empty))
         TakeMessages()
         Assert.Equal(0, Foil_Data_Count(0))
