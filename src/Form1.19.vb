@@ -227,8 +227,7 @@ err_general:
 
 
     Private Sub PrintDocument_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs)
-        ' Used only for its size and resolution. It is replaced by the clipboard image before
-        ' drawing.
+        ' Used only for its size. It is replaced by the clipboard image before drawing.
         Dim bm2 As New Bitmap(Big_Picture.Width - 10, Big_Picture.Height - 10)
 
 
@@ -236,8 +235,11 @@ err_general:
         e_rec = e.PageBounds
 
         Dim DpiX, DpiY As Single
-        DpiX = bm2.HorizontalResolution
-        DpiY = bm2.VerticalResolution
+        ' The screen's resolution, which Windows also gives a new Bitmap (libgdiplus gives it 0).
+        Using Screen_Graphics As Graphics = Big_Picture.CreateGraphics
+            DpiX = Screen_Graphics.DpiX
+            DpiY = Screen_Graphics.DpiY
+        End Using
 
         '#2/18/2009 for small pictures, the clipboard printing scales things smaller, this is here to enlarge.
         Dim Ratio_Mult As Double

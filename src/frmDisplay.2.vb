@@ -452,13 +452,16 @@ ErrorHandler:
         Dim pageSize As System.Drawing.SizeF 'local variable holding the values of the referenced printing rectangle
         Dim hRes As Single, vRes As Single 'Page horizontal and vertical resolution values
         Dim ScaleFactor As Double 'local variable holding calculated scale factor for print out
-        ' This bitmap supplies only the size and resolution for scaling. The printed image is read
-        ' from the clipboard after Redraw.
+        ' This bitmap supplies only the size for scaling. The printed image is read from the
+        ' clipboard after Redraw.
         tmpBitmap = New Bitmap(Picture1.Width - 10, Picture1.Height - 10)
         'we need a page bounds rectangle
         pageRectangle = e.PageBounds
-        hRes = tmpBitmap.HorizontalResolution
-        vRes = tmpBitmap.VerticalResolution
+        ' The screen's resolution, which Windows also gives a new Bitmap (libgdiplus gives it 0).
+        Using ScreenGraphics As Graphics = Picture1.CreateGraphics
+            hRes = ScreenGraphics.DpiX
+            vRes = ScreenGraphics.DpiY
+        End Using
 
         'the image is drawn to 95% of the printer page width
         ScaleFactor = (0.95 * pageRectangle.Width / tmpBitmap.Width)

@@ -102,8 +102,18 @@ Friend Class frmMeanLineMod
 
         Original_Header = Original_Name_Mod(Airfoil)
 
+        ' Both modes' working values come from this section's store, so OK writes back its own.
+        For I = 1 To 3
+            Design_Cl(I) = Design_Cl_Mod(I, Airfoil)
+            MeanLine(I) = MeanLine_Mod(I, Airfoil)
+            MaxMean(I) = MaxMean_Mod(I, Airfoil)
+            MaxMeanPosition(I) = MaxMeanPosition_Mod(I, Airfoil)
+        Next
+
         If Not Six_Digit_Mod(Airfoil) Then
             FourDigit.Checked = True
+            Frame5.Text = "Maximum Displacement"
+            Frame6.Text = "Chordwide Postion Of Maximum"
             ' Four-digit bar value = 100 * value + 1000, so 1000 is zero. Example: 2.5 maps to
             ' 1250.
             Design_Lift1_Bar.Value = CInt(100.0# * MaxMean_Mod(1, Airfoil) + 1000.0#)
@@ -126,6 +136,8 @@ Friend Class frmMeanLineMod
             MaxMeanPosition(3) = MaxMeanPosition_Mod(3, Airfoil)
         Else
             SixDigit.Checked = True
+            Frame5.Text = "Design Lift Coefficient"
+            Frame6.Text = "Mean Line Designation"
             ' Six-digit bar value = 1000 * Cl + 1000. Example: Cl 0.3 maps to 1300. The same bar
             ' serves both modes at different scales.
             Design_Lift1_Bar.Value = CInt(1000.0# * Design_Cl_Mod(1, Airfoil) + 1000.0#)

@@ -199,6 +199,35 @@ Public Class SlipTests
     End Sub
 
     <Fact>
+    Public Sub MeanLineOpensWithTheCaptionsAndOtherModeValuesOfItsSection()
+        Dim Captions() As String = Nothing, Offered As String = ""
+        Start()
+        Fresh()
+        Answer("frmMeanLineMod", Sub(F)
+                                     CType(F, frmMeanLineMod).FourDigit.PerformClick()
+                                     Scroll(F, "Design_Lift1_Bar_Change", 1200)
+                                     Scroll(F, "MeanLine1_Bar_Change", 40)
+                                     CType(F, frmMeanLineMod).Cancel.PerformClick()
+                                 End Sub)
+        Run(Sub() MainForm.mnuMeanLineModify_Click(Nothing, EventArgs.Empty))
+        ' A fresh section opens in 6 digit mode; OK there keeps its own 4 digit values.
+        Fresh()
+        Answer("frmMeanLineMod", Sub(F)
+                                     Captions = {CType(F, frmMeanLineMod).Frame5.Text, CType(F, frmMeanLineMod).Frame6.Text}
+                                     CType(F, frmMeanLineMod).UpdateCalcs.PerformClick()
+                                 End Sub)
+        Run(Sub() MainForm.mnuMeanLineModify_Click(Nothing, EventArgs.Empty))
+        Answer("frmMeanLineMod", Sub(F)
+                                     CType(F, frmMeanLineMod).FourDigit.PerformClick()
+                                     Offered = CType(F, frmMeanLineMod).Design_Lift1.Text
+                                     CType(F, frmMeanLineMod).Cancel.PerformClick()
+                                 End Sub)
+        Run(Sub() MainForm.mnuMeanLineModify_Click(Nothing, EventArgs.Empty))
+        Assert.Equal({"Design Lift Coefficient", "Mean Line Designation"}, Captions)
+        Assert.Equal(FormatNumber(0, 2), Offered)
+    End Sub
+
+    <Fact>
     Public Sub CoordinateDialogShowsAndKeepsTheSectionName()
         Dim Shown As String = ""
         Start()

@@ -196,10 +196,8 @@ Public Class ViewToolsTests
                                  F.Close()
                              End Sub)
         Run(Sub() MainForm.mnuViewResults_Click(Nothing, EventArgs.Empty))
-        ' Under Mono the picture pages (drawn in inches) stay blank on a bitmap, so only the text
-        ' page is checked for ink; the picture handlers are checked to run without an error.
         Assert.Equal(3, Pages.Count)
-        Assert.True(Pages(2) > 100)
+        Assert.All(Pages, Sub(Page) Assert.True(Page > 100))
         Assert.Empty(TakeMessages())
     End Sub
 
