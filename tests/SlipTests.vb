@@ -175,13 +175,8 @@ Public Class SlipTests
         Assert.Equal(51, Foil_Data_Count(1))
     End Sub
 
-    <Fact>
-    Public Sub MeanLineCancelKeepsTheNameAndTheReopenedDialogAppliesWhatItShows()
-        Start()
-        Fresh()
-        Dim Name = Header(Airfoil)
-        Dim Before = Enumerable.Range(1, 51).Select(Function(I) Air_Foil_Data_Y(I, Airfoil)).ToArray()
-        ' 2 % camber at 40 % previewed, then cancelled.
+    ''' <summary>Opens Edit > Mean Line Modification, previews 2 % camber at 40 % in 4 digit mode, then Cancel.</summary>
+    Private Sub CancelledFourDigitMeanLine()
         Answer("frmMeanLineMod", Sub(F)
                                      CType(F, frmMeanLineMod).FourDigit.PerformClick()
                                      Scroll(F, "Design_Lift1_Bar_Change", 1200)
@@ -189,6 +184,15 @@ Public Class SlipTests
                                      CType(F, frmMeanLineMod).Cancel.PerformClick()
                                  End Sub)
         Run(Sub() MainForm.mnuMeanLineModify_Click(Nothing, EventArgs.Empty))
+    End Sub
+
+    <Fact>
+    Public Sub MeanLineCancelKeepsTheNameAndTheReopenedDialogAppliesWhatItShows()
+        Start()
+        Fresh()
+        Dim Name = Header(Airfoil)
+        Dim Before = Enumerable.Range(1, 51).Select(Function(I) Air_Foil_Data_Y(I, Airfoil)).ToArray()
+        CancelledFourDigitMeanLine()
         Assert.Equal(Name, Header(Airfoil))
         ' Reopened, it shows no camber, and OK applies none.
         Answer("frmMeanLineMod", Sub(F) CType(F, frmMeanLineMod).UpdateCalcs.PerformClick())
@@ -203,13 +207,7 @@ Public Class SlipTests
         Dim Captions() As String = Nothing, Offered As String = ""
         Start()
         Fresh()
-        Answer("frmMeanLineMod", Sub(F)
-                                     CType(F, frmMeanLineMod).FourDigit.PerformClick()
-                                     Scroll(F, "Design_Lift1_Bar_Change", 1200)
-                                     Scroll(F, "MeanLine1_Bar_Change", 40)
-                                     CType(F, frmMeanLineMod).Cancel.PerformClick()
-                                 End Sub)
-        Run(Sub() MainForm.mnuMeanLineModify_Click(Nothing, EventArgs.Empty))
+        CancelledFourDigitMeanLine()
         ' A fresh section opens in 6 digit mode; OK there keeps its own 4 digit values.
         Fresh()
         Answer("frmMeanLineMod", Sub(F)
