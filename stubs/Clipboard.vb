@@ -1,8 +1,9 @@
 Option Strict Off
 
 ' Stand-in for the image members of My.Computer.Clipboard (Clear, SetImage, GetImage): under Mono
-' SetImage then GetImage gives Nothing, so the last image is kept inside the program. The text
-' members go to the real clipboard.
+' SetImage then GetImage gives Nothing, so a copy of the last image is kept inside the program and
+' each GetImage gives a new copy of it, as the clipboard does. The text members go to the real
+' clipboard.
 Namespace My
     Partial Friend Class MyComputer
         Private ReadOnly Kept_Clipboard As New ImageClipboard
@@ -23,11 +24,12 @@ Namespace My
         End Sub
 
         Public Sub SetImage(Picture As Image)
-            Kept_Image = Picture
+            Kept_Image = CType(Picture.Clone(), Image)
         End Sub
 
         Public Function GetImage() As Image
-            Return Kept_Image
+            If Kept_Image Is Nothing Then Return Nothing
+            Return CType(Kept_Image.Clone(), Image)
         End Function
 
         Public Sub SetText(Text As String)

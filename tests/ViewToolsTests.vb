@@ -274,7 +274,7 @@ Public Class ViewToolsTests
         Assert.True(Run(Function()
                             MainForm.mnuGraphVelocity_Click(Nothing, EventArgs.Empty)
                             MainForm.mnuGraphPressure_Click(Nothing, EventArgs.Empty)
-                            Return MainForm.Big_Picture.Image Is Project1.My.MyProject.Computer.Clipboard.GetImage()
+                            Return Pixels(MainForm.Big_Picture.Image).SequenceEqual(Pixels(Project1.My.MyProject.Computer.Clipboard.GetImage()))
                         End Function))
         Run(Sub() MainForm.mnuDeleteAirfoil_Click(Nothing, EventArgs.Empty))
         Assert.Equal(0, Ink(Run(Function() Pixels(MainForm.Big_Picture.Image))))
