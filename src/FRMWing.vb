@@ -596,8 +596,9 @@ OutOfRange:
         Dim bufferGraphic As BufferedGraphics
         Dim buffer_Airfoil_Point As System.Drawing.Pen
 
+        Dim pictureGraphics As Graphics = Form1.Big_Picture.CreateGraphics
         context = BufferedGraphicsManager.Current
-        bufferGraphic = context.Allocate(Form1.Big_Picture.CreateGraphics, Form1.Big_Picture.DisplayRectangle)
+        bufferGraphic = context.Allocate(pictureGraphics, Form1.Big_Picture.DisplayRectangle)
 
 
         bufferGraphic.Graphics.FillRectangle(Background_C, New Rectangle(0, 0, Form1.Big_Picture.Width, Form1.Big_Picture.Height))
@@ -648,7 +649,7 @@ OutOfRange:
         Next i
         ' The same buffer is rendered twice: once to the screen and once into a bitmap that is 10
         ' px smaller.
-        bufferGraphic.Render(Form1.Big_Picture.CreateGraphics)
+        bufferGraphic.Render(pictureGraphics)
 
         Dim bm1 As Bitmap
         bm1 = New Bitmap(Form1.Big_Picture.Width - 10, Form1.Big_Picture.Height - 10)
@@ -661,11 +662,12 @@ OutOfRange:
             My.Computer.Clipboard.SetImage(bm1)
         End Using
 
+ErrorExit:
+        If Not bm1 Is Nothing Then bm1.Dispose()
         buffer_Airfoil_Point.Dispose()
         bufferGraphic.Dispose()
+        pictureGraphics.Dispose()
         Background_C.Dispose()
-
-ErrorExit:
     End Sub
     Private Sub Washout_Bar_Change(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.ScrollEventArgs) Handles Washout_Bar.Scroll
         On Error GoTo ErrorExit
