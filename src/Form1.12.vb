@@ -81,6 +81,7 @@ Partial Friend Class Form1
         Exit Sub
 Error_Trap:
         MsgBox("Error number " & Str(Err.Number) & " has occured in the Boundary_Draw subroutine." & vbCrLf & "Please report all errors to support@wingworks.example")
+        Scr_Bounds.Dispose()
 
     End Sub
 
@@ -198,6 +199,7 @@ Error_Trap:
         Exit Sub
 Error_Trap:
         MsgBox("Error number " & Str(Err.Number) & " has occured in the Pressure_Draw subroutine." & vbCrLf & "Please report all errors to support@wingworks.example")
+        Scr_Pres.Dispose()
 
     End Sub
 End Class
