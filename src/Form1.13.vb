@@ -206,6 +206,7 @@ Partial Friend Class Form1
 
         End If
 
+Dispose_Objects:
         Thin_Blk.Dispose()
         Thin_Red.Dispose()
         Thin_Blu.Dispose()
@@ -218,8 +219,9 @@ Partial Friend Class Form1
         Exit Sub
 
 ErrorHandler:
-        ' Any runtime error skips the rest of the plot and only reports the error number.
+        ' Any runtime error skips the rest of the plot, reports the error number and releases the drawing objects.
         MsgBox("Error number " & Str(Err.Number) & " has occured in the pressure_Draw2 subroutine." + ControlChars.CrLf + "Please report all errors to support@wingworks.example")
+        Resume Dispose_Objects
 
     End Sub
 
