@@ -141,7 +141,7 @@ Partial Friend Class Form1
             Index = Index + 1
         Loop
         ' Smooth mode shows only the curves, without the stagnation or boundary-layer markers.
-        If mnuSmoothSelected = True Then Exit Sub
+        If mnuSmoothSelected = True Then GoTo Dispose_Objects
         'Draw the viewpoint
         drawingBuffer.Graphics.FillEllipse(Control_Brush, New Rectangle(CInt(N - Circle_Screen_Small / 2), CInt(O - Circle_Screen_Small / 2), CInt(Circle_Screen_Small), CInt(Circle_Screen_Small)))
         If mnuViscous.Checked = True Then
@@ -169,8 +169,8 @@ Partial Friend Class Form1
                 J = CInt(X / Chord(Airfoil) * Scale_Factor + Center_X)
                 K = CInt((1 + Graphic / Speed) * Velocity_Height) + Center_Line
                 L = CInt(-(Y / Chord(Airfoil)) * Scale_Factor + Center_Y)
-                drawingBuffer.Graphics.FillEllipse(Vector_Brush, New Rectangle(CInt(J - Circle_Screen_Large / 2), CInt(K - Circle_Screen_Large / 2), CInt(Circle_Screen_Medium), CInt(Circle_Screen_Medium)))
-                drawingBuffer.Graphics.FillEllipse(Vector_Brush, New Rectangle(CInt(J - Circle_Screen_Large / 2), CInt(L - Circle_Screen_Large / 2), CInt(Circle_Screen_Medium), CInt(Circle_Screen_Medium)))
+                drawingBuffer.Graphics.FillEllipse(Vector_Brush, New Rectangle(CInt(J - Circle_Screen_Medium / 2), CInt(K - Circle_Screen_Medium / 2), CInt(Circle_Screen_Medium), CInt(Circle_Screen_Medium)))
+                drawingBuffer.Graphics.FillEllipse(Vector_Brush, New Rectangle(CInt(J - Circle_Screen_Medium / 2), CInt(L - Circle_Screen_Medium / 2), CInt(Circle_Screen_Medium), CInt(Circle_Screen_Medium)))
             End If
             ' An upper length at or beyond the arc length of the last point means the event is
             ' absent.
@@ -180,8 +180,8 @@ Partial Friend Class Form1
                 ' This assumes Graphic is positive on the upper surface.
                 K = CInt((-Graphic / Speed + 1) * Velocity_Height) + Center_Line
                 L = CInt(-(Y / Chord(Airfoil)) * Scale_Factor + Center_Y)
-                drawingBuffer.Graphics.FillEllipse(Line_Brush, New Rectangle(CInt(J - Circle_Screen_Large / 2), CInt(K - Circle_Screen_Large / 2), CInt(Circle_Screen_Medium), CInt(Circle_Screen_Medium)))
-                drawingBuffer.Graphics.FillEllipse(Line_Brush, New Rectangle(CInt(J - Circle_Screen_Large / 2), CInt(L - Circle_Screen_Large / 2), CInt(Circle_Screen_Medium), CInt(Circle_Screen_Medium)))
+                drawingBuffer.Graphics.FillEllipse(Line_Brush, New Rectangle(CInt(J - Circle_Screen_Medium / 2), CInt(K - Circle_Screen_Medium / 2), CInt(Circle_Screen_Medium), CInt(Circle_Screen_Medium)))
+                drawingBuffer.Graphics.FillEllipse(Line_Brush, New Rectangle(CInt(J - Circle_Screen_Medium / 2), CInt(L - Circle_Screen_Medium / 2), CInt(Circle_Screen_Medium), CInt(Circle_Screen_Medium)))
             End If
             If Upper_Separation_Length < Airfoil_Surface(2 * Foil_Data_Count(Airfoil) - 1, Airfoil) Then
                 TransitionGraphics(Airfoil, Upper_Separation_Length, X, Y, Graphic, Foil_Velocity)
@@ -193,6 +193,7 @@ Partial Friend Class Form1
             End If
         End If
 
+Dispose_Objects:
         Line_Pen.Dispose()
         Foil_Pen.Dispose()
         Grid_Pen.Dispose()
@@ -206,6 +207,7 @@ Partial Friend Class Form1
 Err_Handler:
         ' Reports the error and abandons the rest of the drawing.
         MsgBox("Error number " & Str(Err.Number) & " has occured in the Velocity_Draw subroutine." & Chr(13) & Chr(10) & "Please report all errors to bugs@vendor.example")
+        Resume Dispose_Objects
     End Sub
 
 End Class
