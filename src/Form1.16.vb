@@ -56,7 +56,7 @@ Partial Class Form1
         'Find the left and right limites for the slope relationships on plot.
         Dim Min_Lift = Lift_Coef(0, 0)
         For Foil = 0 To Num_Airfoil - 1
-            Max_Lift(Foil) = Lift_Coef(Foil, 0)
+            Max_Lift(Foil) = Lift_Coef(0, Foil)
             For Span = 0 To Num_Alpha
                 If Lift_Coef(Span, Foil) < Min_Lift Then
                     Min_Lift = Lift_Coef(Span, Foil)
@@ -99,8 +99,8 @@ Partial Class Form1
 
         Dim Min_Drag = Drag_Coef(0, 0)
         For Foil = 0 To Num_Airfoil - 1
-            Max_Drag(Foil) = Drag_Coef(0, 0)
-            For Span = 1 To Num_Alpha - 1
+            Max_Drag(Foil) = Drag_Coef(0, Foil)
+            For Span = 1 To Num_Alpha
                 If Drag_Coef(Span, Foil) > Max_Drag(Foil) Then Max_Drag(Foil) = Drag_Coef(Span, Foil)
                 If Drag_Coef(Span, Foil) < Min_Drag Then Min_Drag = Drag_Coef(Span, Foil)
                 If Lift_Coef(Span, Foil) = Max_Lift(Foil) Then
@@ -226,7 +226,7 @@ Partial Class Form1
         ' Right edges beyond 0.1 get a grid line every 0.008 instead of every 0.004. The loop
         ' bound lets the last line reach RightSide despite rounding in the running sum.
         If RightSide > 0.1 Then Increment_V_Grid = 0.008
-        Do While Counter_V_Grid < (RightSide + Increment_V_Grid)
+        Do While Counter_V_Grid < (RightSide + Increment_V_Grid / 4)
             'Calculate screen coordinate which is proportional to the drag value.
             DoublePlotLocation1 = (Counter_V_Grid - LeftSide) / (RightSide - LeftSide)
             Plot_Vertical_Grid_Line(e, DoublePlotLocation1, Counter_V_Grid, Upper, Lower, RightSide, LeftSide, 0, 0, 0)
