@@ -313,6 +313,9 @@ Partial Friend Class Form1
         Exit Sub
 ' On any error the rest of the picture is skipped and only a message is shown.
 Err_Handler:
+        FontBrush.Dispose()
+        ScreenFont.Dispose()
+        FontStringFormat.Dispose()
         MsgBox("Error number " & Str(Err.Number) & " has occured in the GraphAlpha subroutine." & vbCrLf & "Please report all errors to support@wingtools.example")
     End Sub
     ''' <summary>
@@ -392,7 +395,7 @@ Err_Handler:
                 End If
                 '
                 'If both values and both angles of attack are between the limits then draw a line between the two points.
-                If Variable2(Alpha_Count - 1) >= Lower And Variable2(Alpha_Count) <= Upper And Variable2(Alpha_Count) >= Lower And
+                If Variable2(Alpha_Count - 1) <= Upper And Variable2(Alpha_Count - 1) >= Lower And Variable2(Alpha_Count) <= Upper And Variable2(Alpha_Count) >= Lower And
                     Alpha(Alpha_Count - 1, Air_Foil_Count) / Degree >= LeftSide And Alpha(Alpha_Count - 1, Air_Foil_Count) / Degree <= RightSide And
                     Alpha(Alpha_Count, Air_Foil_Count) / Degree >= LeftSide And Alpha(Alpha_Count, Air_Foil_Count) / Degree <= RightSide Then
                     e.Graphics.DrawLine(RedPen, LastX, LastY, NewX, NewY)
@@ -436,6 +439,8 @@ Err_Handler:
         FontBrush.Dispose()
         Exit Sub
 Err_Handler:
+        If RedPen IsNot Nothing Then RedPen.Dispose()
+        If FontBrush IsNot Nothing Then FontBrush.Dispose()
         MsgBox("Error number " & Str(Err.Number) & " has occured in the Plot_VS_Alpha subroutine." & vbCrLf & "Please report all errors to support@wingtools.example")
     End Sub
     ''' <summary>
