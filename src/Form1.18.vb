@@ -511,6 +511,8 @@ Err_Handler:
 
                     For i = 0 To Num_Alpha
                         Reynolds(i, j - 1) = Reynolds(i, j)
+                        Alpha(i, j - 1) = Alpha(i, j)
+                        Free_Stream(i, j - 1) = Free_Stream(i, j)
                         Lift_Coef(i, j - 1) = Lift_Coef(i, j)
                         Pitch_Mom_25(i, j - 1) = Pitch_Mom_25(i, j)
                         Drag_Coef(i, j - 1) = Drag_Coef(i, j)
