@@ -267,12 +267,14 @@ err_general:
         mnuPrint.Checked = False
 
         ' If Display put no image on the clipboard, bm2 becomes Nothing and DrawImage throws.
+        bm2.Dispose()
         bm2 = My.Computer.Clipboard.GetImage()
         ' Cleared again after the read, so later GetImage calls return Nothing until the next
         ' Display.
         My.Computer.Clipboard.Clear()
 
         e.Graphics.DrawImage(CType(bm2, Drawing.Image), e_rec.Left, e_rec.Top, Image_Size.Width, Image_Size.Height)
+        bm2.Dispose()
 
         e.HasMorePages = False
 
@@ -698,9 +700,14 @@ err_general:
         CommonDialog1Save.InitialDirectory = Results_Directory
         If CommonDialog1Save.ShowDialog() = DialogResult.Cancel Then GoTo Exit_Save_Image_Click
 
-        ' The file written is the clipboard image, not the blank bitmap made above. With no image
-        ' on the clipboard the Save call fails.
+        ' The file written is the clipboard image, not the blank bitmap made above. An earlier
+        ' save or print clears the clipboard, so the plot is then drawn again to put it back.
         Bit_InitialValue = My.Computer.Clipboard.GetImage
+        If Bit_InitialValue Is Nothing Then
+            Display()
+            Bit_InitialValue = My.Computer.Clipboard.GetImage
+        End If
+        If Bit_InitialValue Is Nothing Then GoTo Exit_Save_Image_Click
         ' The chosen image path replaces Data_File for the current airfoil.
         Data_File(Airfoil) = CommonDialog1Save.FileName
 

@@ -132,9 +132,14 @@ Public Class FileTests
         Fresh()
         AnswerFile(Name)
         Run(Sub() MainForm.mnuSaveImage_Click(Nothing, EventArgs.Empty))
-        Using Picture = Image.FromFile(Name)
-            Assert.True(Picture.Width > 100)
-        End Using
+        ' The first save clears the clipboard; a second save still writes the picture.
+        AnswerFile(Name & "2.jpg")
+        Run(Sub() MainForm.mnuSaveImage_Click(Nothing, EventArgs.Empty))
+        For Each Saved In {Name, Name & "2.jpg"}
+            Using Picture = Image.FromFile(Saved)
+                Assert.True(Picture.Width > 100)
+            End Using
+        Next
         Assert.Equal(Dir & "/", Results_Directory)
     End Sub
 
