@@ -285,6 +285,7 @@ ERROR_HANDLER:
 		Calculate_Smooth()
 		If ErrorFlag Then
 			Foil_Data_Count(Airfoil) = 0
+			ErrorFlag = False
 			Exit Sub
 		Else
 			Display()
