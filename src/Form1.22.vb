@@ -151,7 +151,7 @@ Partial Friend Class Form1
 			' Each cell is right-aligned to a fixed width that matches the header spacing. A cell
 			' wider than its width gives Space a negative count, which raises an error handled
 			' below.
-			FileName = Space(2) & Space(5 - Len(Cell)) & Cell
+			FileName = Space(2) & Cell.PadLeft(5)
 			If mnuConstantLift.Checked Or mnuWing.Checked Then 
 				Cell = Format(Reynolds(i, Airfoil), "0.00e00")
 				FileName = FileName & Space(8 - Len(Cell)) & Cell
