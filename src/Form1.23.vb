@@ -180,6 +180,7 @@ Partial Friend Class Form1
         Dim PercentChord As String
         Dim PercentChord1 As String
         Dim PercentChord2 As String
+        Dim DecimalSeparator As String = System.Globalization.NumberFormatInfo.CurrentInfo.NumberDecimalSeparator
 
         If mnuViscous.Checked Then
             Header = Space(2) & "Upper Surface" & Space(49) & "Lower Surface"
@@ -225,7 +226,7 @@ Partial Friend Class Form1
                 ' Pads the front until the decimal point is the 7th character, so the values line
                 ' up on the point. For example, " 12.345" becomes "    12.345", 10 characters
                 ' wide.
-                While Mid(PercentChord, 7, 1) <> "." : PercentChord = " " & PercentChord : End While
+                While Mid(PercentChord, 7, 1) <> DecimalSeparator : PercentChord = " " & PercentChord : End While
                 Header = Header & PercentChord & Space(1)
 
 
@@ -233,14 +234,14 @@ Partial Friend Class Form1
                 If Mid(PercentChord, 1, 1) <> "-" Then
                     PercentChord = " " & PercentChord
                 End If
-                While Mid(PercentChord, 7, 1) <> "." : PercentChord = " " & PercentChord : End While
+                While Mid(PercentChord, 7, 1) <> DecimalSeparator : PercentChord = " " & PercentChord : End While
                 Header = Header & PercentChord & Space(1)
 
 
                 PercentChord = FormatNumber(Pressure_Coef((2 * i) - 1), 3)
                 ' The decimal point goes to the 5th character, with no sign space added first. For
                 ' example, "-1.234" becomes "  -1.234", 8 characters wide.
-                While Mid(PercentChord, 5, 1) <> "." : PercentChord = " " & PercentChord : End While
+                While Mid(PercentChord, 5, 1) <> DecimalSeparator : PercentChord = " " & PercentChord : End While
                 Header = Header & PercentChord & Space(2)
 
                 If mnuViscous.Checked Then
@@ -273,19 +274,19 @@ Partial Friend Class Form1
                 If Mid(PercentChord, 1, 1) <> "-" Then
                     PercentChord = " " & PercentChord
                 End If
-                While Mid(PercentChord, 7, 1) <> "." : PercentChord = " " & PercentChord : End While
+                While Mid(PercentChord, 7, 1) <> DecimalSeparator : PercentChord = " " & PercentChord : End While
                 Header = Header & PercentChord & Space(1)
 
                 PercentChord = FormatNumber(0.3048 * Velocity((2 * j) - 1), 3)
                 If Mid(PercentChord, 1, 1) <> "-" Then
                     PercentChord = " " & PercentChord
                 End If
-                While Mid(PercentChord, 7, 1) <> "." : PercentChord = " " & PercentChord : End While
+                While Mid(PercentChord, 7, 1) <> DecimalSeparator : PercentChord = " " & PercentChord : End While
                 Header = Header & PercentChord & Space(1)
 
 
                 PercentChord = FormatNumber(Pressure_Coef((2 * j) - 1), 3)
-                While Mid(PercentChord, 5, 1) <> "." : PercentChord = " " & PercentChord : End While
+                While Mid(PercentChord, 5, 1) <> DecimalSeparator : PercentChord = " " & PercentChord : End While
                 Header = Header & PercentChord & Space(2)
 
                 If mnuViscous.Checked Then
