@@ -3,7 +3,7 @@ Partial Friend Class Form1
 
     Public Sub mnuFileSaveCoefficientsText_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuFileSaveCoefficientsText.Click
 
-' Any runtime error jumps to UIError, which ends the routine with no message.
+' Any runtime error jumps to UIError, which closes the file and shows the error message.
 On Error GoTo UIError
 
     Dim Num_Char, I, J, K As Integer
@@ -130,7 +130,7 @@ On Error GoTo UIError
             String_A = FormatNumber(Alpha(I, 0) / Degree, 2)
             ' Space(width - Len) right-aligns each column. A value wider than its column gives a
             ' negative count, which raises an error and goes to UIError.
-            Big_String = Space(5 - Len(String_A)) & String_A
+            Big_String = String_A.PadLeft(5)
             String_A = Format(Reynolds(I, 0), "0.00e+00")
             ' The Reynolds and speed columns read index 0 (root) for all three wing sections.
             ' Lift, pitch and drag read section J.
@@ -282,7 +282,7 @@ On Error GoTo UIError
         PrintLine(1, Big_String)
         For I = 0 To Num_Alpha
             String_A = FormatNumber(Alpha(I, J) / Degree, 2)
-            Big_String = Space(5 - Len(String_A)) & String_A
+            Big_String = String_A.PadLeft(5)
             If mnuConstantLift.Checked Then
                 String_A = Format(Reynolds(I, J), "0.00e+00")
                 Big_String = Big_String & Space(10 - Len(String_A)) & String_A
@@ -360,6 +360,8 @@ On Error GoTo UIError
 Exit Sub
 
 UIError: 
+    FileClose(1)
+    MsgBox(Err.Description, MsgBoxStyle.Exclamation)
 
 End Sub
 
