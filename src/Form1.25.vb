@@ -13,9 +13,9 @@ Partial Friend Class Form1
         Dim Temp As Integer
         Dim Cr_Location As Double
 
-        ' Any runtime error jumps past CloseFile. A partly written file is left behind, and
-        ' neither SaveDirectoryInformation nor the menu-removing Refresh runs.
-        On Error GoTo ExitSub
+        ' Any runtime error is reported to the user, and the handler then continues at
+        ' CloseFile, so SaveDirectoryInformation and the menu-removing Refresh still run.
+        On Error GoTo WriteError
         ' With no airfoil loaded, the handler returns at once with no dialog.
         If Foil_Data_Count(Airfoil) = 0 Then GoTo ExitSub
         ' need bogus assignment to force a paint event to remove menu
@@ -369,6 +369,7 @@ Partial Friend Class Form1
             Next I
         End If
 CloseFile:
+        On Error GoTo ExitSub
         FileClose(1)
         ' This runs after both a save and a cancel, storing the Results_Directory taken from the
         ' chosen file name.
@@ -376,6 +377,9 @@ CloseFile:
         'removes menu
         Refresh()
         Return
+WriteError:
+        MsgBox(Err.Description, MsgBoxStyle.Exclamation)
+        Resume CloseFile
 ExitSub:
     End Sub
 End Class
