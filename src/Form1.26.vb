@@ -316,7 +316,7 @@ Partial Friend Class Form1
                             If Mid(Temp_String, 1, 1) <> "-" Then Temp_String = " " & Temp_String
                             ' Left-pads until the decimal point sits at position 7, so the value
                             ' fills 9 characters. For example " 12.34" becomes "    12.34".
-                            Do Until Mid(Temp_String, 7, 1) = "."
+                            Do Until Mid(Temp_String, 7, 1) = Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator
                                 Temp_String = " " & Temp_String
                             Loop
                             Temp_String0 = Temp_String0 & Temp_String & Space(1)
@@ -325,14 +325,14 @@ Partial Friend Class Form1
                             If Mid(Temp_String, 1, 1) <> "-" Then Temp_String = " " & Temp_String
                             ' Same padding rule with the decimal point at position 6, giving 8
                             ' characters for the m/sec value.
-                            Do Until Mid(Temp_String, 6, 1) = "."
+                            Do Until Mid(Temp_String, 6, 1) = Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator
                                 Temp_String = " " & Temp_String
                             Loop
                             Temp_String0 &= Temp_String
                             Temp_String = FormatNumber(Press_Coef(2 * m - 1, p, k), 3)
                             ' Pressure coefficient gets no sign space. Padding puts the decimal
                             ' point at position 5, so the value fills 8 characters.
-                            Do Until Mid(Temp_String, 5, 1) = "."
+                            Do Until Mid(Temp_String, 5, 1) = Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator
                                 Temp_String = " " & Temp_String
                             Loop
                             Temp_String0 &= Temp_String
@@ -359,5 +359,6 @@ Partial Friend Class Form1
 			Exit Sub
 		End If
 Cancel_Save:
+		If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Exclamation)
 	End Sub
 End Class
