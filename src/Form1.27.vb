@@ -304,12 +304,13 @@ Partial Friend Class Form1
 		
 		Exit Sub
 		
-' Any error ends the export without a message; lines already appended stay in the file.
+' Any error ends the export with a message; lines already appended stay in the file.
 IO_Error_Handler: 
+		MsgBox("The surface results file could not be completed." & VB.vbCrLf & Err.Description)
 	End Sub
 	''' <summary>
 	''' Shows the save dialog for a coordinate file. On success, stores the path in Data_File and
-	''' its folder in Airfoil_Directory. Cancel_Button_Set returns True only when the user cancels.
+	''' its folder in Airfoil_Directory. Cancel_Button_Set returns True when the user cancels or the dialog fails.
 	''' </summary>
 	Private Sub Generic_Airfoil_Save(ByRef Cancel_Button_Set As Boolean)
 		Dim Default_File_Name, File_Name_And_Path As String
@@ -357,7 +358,8 @@ IO_Error_Handler:
 Error_Msg_Exit: 
 		
 		' Errors 1 to 32000 are reported as a bad header-based name; any other number closes
-		' silently. Cancel_Button_Set stays False in both cases.
+		' silently. Cancel_Button_Set is set True in both cases.
+		Cancel_Button_Set = True
 		Select Case Err.Number
 			Case 1 To 32000
 				MsgBox("The preliminary file name is created using the Airfoil title lines." & VB.vbCrLf & "One or more may contain characters which are invalid in a file name.")
@@ -430,8 +432,10 @@ Error_Msg_Exit:
 		
 		Exit Sub
 		
-' Errors, including a failed open or write, end the save with no message.
+' Errors, including a failed open or write, close the file and end the save with a message.
 IO_Error_Handler: 
+		MsgBox("The airfoil file could not be saved." & VB.vbCrLf & Err.Description)
+		FileClose(1)
 	End Sub
 	''' <summary>
 	''' Writes all points in stored order after the header line, with no count line.
@@ -468,5 +472,6 @@ IO_Error_Handler:
 		Exit Sub
 		
 IO_Error_Handler: 
+		FileClose(1)
 	End Sub
 End Class

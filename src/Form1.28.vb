@@ -59,6 +59,7 @@ Partial Friend Class Form1
 
         Exit Sub
 Err:
+        FileClose(1)
     End Sub
 
   
