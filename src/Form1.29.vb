@@ -54,9 +54,9 @@ Partial Friend Class Form1
             X0 = X1
             Y0 = Y1
         Next I
+ErrorHandler:  'if we dont have any data just forget about it...
         ABC.Dispose()
         D4.Dispose()
-ErrorHandler:  'if we dont have any data just forget about it...
     End Sub
 
 
