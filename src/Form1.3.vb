@@ -64,6 +64,7 @@ Partial Friend Class Form1
 
 		Exit Sub
 Filler1:
+		FileClose(1)
 		Select Case Err.Number
 			Case 53
 				Design_Directory = Current_Directory & "Design"
