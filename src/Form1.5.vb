@@ -370,6 +370,7 @@ ErrorSection:
 
         '  Save to a file, all data and settings for debugging purposes.
 
+        Dim CallerErrorNumber As Integer = Err.Number
         On Error GoTo NoData
 
         Dim i, j As Integer
@@ -379,7 +380,7 @@ ErrorSection:
         FileOpen(1, Current_Directory & "Errors.txt", OpenMode.Output)
 
         PrintLine(1, "Error in subroutine " & ErrorLocation)
-        PrintLine(1, "Error number: " & Str(Err.Number))
+        PrintLine(1, "Error number: " & Str(CallerErrorNumber))
         PrintLine(1)
 
         PrintLine(1, "Num_Airfoil = " & Str(Num_Airfoil))
