@@ -174,7 +174,7 @@ Partial Friend Class Form1
         'Find angles of attack where calculated lift coefficient passes maximum lift coefficient line
         I = I + 1
         Do While I < Num_Alpha + 1
-            If Lift_Coef(I, 0) > Max_Lift Then Max_Q = Alpha(I, 0)
+            If Lift_Coef(I, 0) > Max_Lift Then Max_Q = Alpha(I, 0) : Max_Lift = Lift_Coef(I, 0)
             I = I + 1
         Loop
 
