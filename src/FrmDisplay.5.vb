@@ -183,6 +183,10 @@ ExitGraphVelocity:
         MsgBox("Error number " & Str(Err.Number) & " has occured in the GraphVelocity subroutine." & vbCrLf & _
         "Please report all errors to support@wingsoftware.example", _
         MsgBoxStyle.OkOnly, Nothing)
+        A_Pen.Dispose()
+        Angle_Font.Dispose()
+        Draw_Format.Dispose()
+        Point_Brush.Dispose()
 
 
     End Sub
