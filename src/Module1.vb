@@ -312,6 +312,7 @@ Module Module1
                     range = upperlim - lowerlim
 
                 Loop
+                I = upperlim
                 '
                 X = Air_Foil_Profile_X(I, L) - ((Air_Foil_Profile_X(I, L) - Air_Foil_Profile_X(I - 1, L)) * _
                                                 (Airfoil_Surface(I, L) - Length) / (Airfoil_Surface(I, L) - Airfoil_Surface(I - 1, L)))
@@ -368,6 +369,7 @@ L0:
                     range = upperlim - lowerlim
 
                 Loop
+                I = upperlim
                 '
                 X = Air_Foil_Profile_X(I, L) - ((Air_Foil_Profile_X(I, L) - Air_Foil_Profile_X(I - 1, L)) * _
                                                 (Airfoil_Surface(I, L) - Length) / (Airfoil_Surface(I, L) - Airfoil_Surface(I - 1, L)))
@@ -397,7 +399,8 @@ L0:
         Dim MyBufferedGraphicsContext As BufferedGraphicsContext = BufferedGraphicsManager.Current
 
         ' Use the graphics context to create the buffer.
-        Dim MyBufferedGraphics As BufferedGraphics = MyBufferedGraphicsContext.Allocate(Form1.Big_Picture.CreateGraphics(), _
+        Dim TargetGraphics As Graphics = Form1.Big_Picture.CreateGraphics()
+        Dim MyBufferedGraphics As BufferedGraphics = MyBufferedGraphicsContext.Allocate(TargetGraphics, _
         Form1.Big_Picture.DisplayRectangle)
 
         ' Draw to the buffer the items currently visible on the screen.
@@ -405,20 +408,17 @@ L0:
         Form1.Big_Picture.Height))
 
         ' Display the contents of the buffer.
-        MyBufferedGraphics.Render(Form1.Big_Picture.CreateGraphics())
+        MyBufferedGraphics.Render(TargetGraphics)
 
-        ' Create the bitmap and print to the clipboard
+        ' Create the bitmap
         Dim printBitmap As New Bitmap((Form1.Big_Picture.Width - 10), (Form1.Big_Picture.Height - 10))
-        ' Any clipboard contents the user had are lost here and again at the end.
-        My.Computer.Clipboard.Clear() 'Clears the contents of the clipboard 
         Using g As Graphics = Graphics.FromImage(printBitmap)
             MyBufferedGraphics.Render(g)
-            ' The blank image goes through the clipboard on its way to Big_Picture.Image.
-            My.Computer.Clipboard.SetImage(printBitmap)
         End Using
         ' The buffer is no longer needed once it has been rendered to the screen and to the
         ' bitmap.
         MyBufferedGraphics.Dispose()
+        TargetGraphics.Dispose()
 
         ' Set the Big_Picture image to the buffered image.
 
@@ -426,7 +426,9 @@ L0:
 
         ' Big_Picture.Image is replaced with the white bitmap, so earlier drawings do not come
         ' back when the control repaints.
-        Form1.Big_Picture.Image = My.Computer.Clipboard.GetImage
+        Dim OldImage As Image = Form1.Big_Picture.Image
+        Form1.Big_Picture.Image = printBitmap
+        If OldImage IsNot Nothing Then OldImage.Dispose()
         My.Computer.Clipboard.Clear() 'Clears the contents of the clipboard 
     End Sub
 
