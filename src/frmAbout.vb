@@ -53,6 +53,7 @@ ErrorHandler:
 
         Exit Sub
 ErrorHandler:
+        MsgBox("Error number " + Str(Err.Number) + " has occured when the support page was opened.")
 
     End Sub
 

@@ -214,10 +214,9 @@ Public Class ViewToolsTests
                            End Sub)
         Run(Sub() MainForm.mnuAbout_Click(Nothing, EventArgs.Empty))
         Assert.Equal({LicensedUser & "", LicenseNumber & ""}, Shown)
-        ' Process.Start finds no browser under Mono and the handler's On Error ends it quietly,
-        ' so only the run without an error message is seen here.
+        ' Process.Start finds no browser under Mono, and each click tells the user so.
         Run(Sub() MainForm.mnuTechSupport_Click(Nothing, EventArgs.Empty))
-        Assert.Empty(TakeMessages())
+        Assert.Equal(2, TakeMessages().Where(Function(M) M.EndsWith("has occured when the support page was opened.")).Count())
     End Sub
 
     <Fact>
