@@ -203,7 +203,7 @@ ErrHandler:
 		On Error GoTo ErrHandler
 		Temp_Value = CDbl(InputBox("Minimum Velocity (miles per hour)"))
 		If Temp_Value >= 3.4 And Temp_Value <= 150 Then 
-            MinVelocity_Bar.Value = Temp_Value * 50 * 5280 / 3600
+            MinVelocity_Bar.Value = Math.Max(MinVelocity_Bar.Minimum, Temp_Value * 50 * 5280 / 3600)
             Minimum_MPH.Text = FormatNumber(Temp_Value, 1) & " miles/hour"
             Free_Stream(Num_Alpha, 0) = Temp_Value * 5280 / 3600
             Minimum_V.Text = FormatNumber(Free_Stream(Num_Alpha, 0), 1) & " ft/sec"
