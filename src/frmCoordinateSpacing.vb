@@ -388,7 +388,8 @@ L0:
         cx = BufferedGraphicsManager.Current
         ' One off-screen buffer is rendered both to the screen and to the clipboard bitmap, so
         ' both show the same picture.
-        drawingBuffer = cx.Allocate(Form1.Big_Picture.CreateGraphics(), Form1.Big_Picture.DisplayRectangle)
+        Dim screenGraphics As Graphics = Form1.Big_Picture.CreateGraphics()
+        drawingBuffer = cx.Allocate(screenGraphics, Form1.Big_Picture.DisplayRectangle)
 
         'Erase current display
         drawingBuffer.Graphics.FillRectangle(BlackBrush, New Rectangle(0, 0, Form1.Big_Picture.Width, Form1.Big_Picture.Height))
@@ -405,7 +406,7 @@ L0:
         Next I
 
         'On the large display
-        drawingBuffer.Render(Form1.Big_Picture.CreateGraphics())
+        drawingBuffer.Render(screenGraphics)
 
         'Place a copy of the graphic into the clipboard
         bm = New Bitmap(Form1.Big_Picture.Width - 10, Form1.Big_Picture.Height - 10)
@@ -416,6 +417,8 @@ L0:
         End Using
 
         drawingBuffer.Dispose()
+        screenGraphics.Dispose()
+        bm.Dispose()
         BlackBrush.Dispose()
 
     End Sub
