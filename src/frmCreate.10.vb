@@ -29,6 +29,8 @@ Partial Friend Class frmCreate
         ' A first point at (0, 0) means no section is loaded. Nothing is drawn, and the thickness
         ' label keeps its earlier text.
         If Air_Foil_Data_X(1, Airfoil) = 0 And Air_Foil_Data_Y(1, Airfoil) = 0 Then
+            Circle_Pen.Dispose()
+            Circle_Brush.Dispose()
             Exit Sub
         End If
 
@@ -408,6 +410,7 @@ Partial Friend Class frmCreate
             End If
 
         Else
+            I = Foil_Data_Count(Airfoil)
             X = CInt(Air_Foil_Data_X(I, Airfoil) / Chord(Airfoil) * Scale_Factor + Center_X)
             Y = CInt((-1) * Air_Foil_Data_Y(I, Airfoil) / Chord(Airfoil) * Scale_Factor + Center_Y)
             Circle_Pen.Color = Color.FromArgb(255, 0, 0, 0)
@@ -431,6 +434,8 @@ Partial Friend Class frmCreate
 Err_Handler:
         ' Receives the method name; nothing after the failing call is drawn.
         SaveAllCreationParametersOnError("New_Airfoil_Draw")
+        Circle_Pen.Dispose()
+        Circle_Brush.Dispose()
     End Sub
 
 #End Region
