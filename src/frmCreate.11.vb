@@ -68,8 +68,10 @@ Create_Airfoil_Error:
         Max_Interations = 1
         Delta_Alpha = 1
 
+        ErrorFlag = False
         Velocity_Profile()
         Generate_Airfoil()
+        If ErrorFlag Then Exit Sub
 
         If Not Symmetric_Create_Option Then
             ' The loop stops when the correction falls under 1e-6 chord. Max_Interations starts at
@@ -97,6 +99,7 @@ Create_Airfoil_Error:
                 Velocity_Profile()
                 ' The shape is rebuilt each pass so the next scan reads the new trailing edge.
                 Generate_Airfoil()
+                If ErrorFlag Then Exit Sub
 
                 Max_Interations = Max_Interations + 1
 
