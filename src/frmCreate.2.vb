@@ -33,7 +33,7 @@ Partial Friend Class frmCreate
 
         ' Place the window near the top of the main form, against its right edge.
         Top = Form1.Top + 20
-        Left = Form1.Width - Width - 40
+        Left = Form1.Left + Form1.Width - Width - 40
 
         ' Keep the header, point count and coordinates as they were on opening, so Cancel can put
         ' them back. Load overwrites all of them below.
@@ -164,7 +164,7 @@ ErrorHandler:
             Slope(5, Airfoil) = 0.0636619778888155
             Theta_Slope(5, Airfoil) = 41
             Slope(6, Airfoil) = 0.0954929668332233
-            Theta_Slope(6, Airfoil) = 86
+            Theta_Slope(6, Airfoil) = 43
             Slope(7, Airfoil) = -0.0954929668332233
             Theta_Slope(7, Airfoil) = 49
             Slope(8, Airfoil) = -0.0636619778888155
@@ -172,7 +172,7 @@ ErrorHandler:
             Slope(9, Airfoil) = -0.0477464834166116
             Theta_Slope(9, Airfoil) = 54
             Slope(10, Airfoil) = -0.0318309889444078
-            Theta_Slope(10, Airfoil) = 120
+            Theta_Slope(10, Airfoil) = 61
             Slope(11, Airfoil) = -0.0318309889444078
             Theta_Slope(11, Airfoil) = 66
             Slope(12, Airfoil) = -0.0318309889444078
