@@ -191,6 +191,9 @@ ErrorHandler:
 
             Exit Sub
 ErrorHandler: 
+            FileClose(1)
+            MsgBox("Error number " & Str(Err.Number) & " has occured in the frmCreate.mnuFileOpen_Click subroutine." & vbCrLf & "Please report all errors to support@vendor.example")
+            Restore_Parameters()
 		End Sub
 		
 		Public Sub mnuFileSave_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuFileSave.Click
@@ -243,6 +246,7 @@ ErrorHandler:
 			Exit Sub
 
 ErrorHandler: 
+            FileClose(1)
             MsgBox("Error number " & Str(Err.Number) & " has occured in the frmCreate.mnuFileSave_Click subroutine." & vbCrLf & "Please report all errors to support@vendor.example")
 		End Sub
 		
@@ -348,7 +352,7 @@ ErrorHandler:
             Slope(10, Airfoil) = -0.0318309889444078
             Theta_Slope(10, Airfoil) = 122
             Slope(11, Airfoil) = -0.0318309889444078
-            Theta_Slope(11, Airfoil) = 172
+            Theta_Slope(11, Airfoil) = 132
             Slope(12, Airfoil) = -0.0318309889444078
             Theta_Slope(12, Airfoil) = 152
 
