@@ -257,11 +257,10 @@ EquationError:
         If Math.Abs(Equation14) > Loop_Error Then
             Loop_Error = Math.Abs(Equation14)
             Convergence_Loop = 14
-        Else
-            If Math.Abs(Equation15) > Loop_Error Then
-                Loop_Error = Math.Abs(Equation15)
-                Convergence_Loop = 15
-            End If
+        End If
+        If Math.Abs(Equation15) > Loop_Error Then
+            Loop_Error = Math.Abs(Equation15)
+            Convergence_Loop = 15
         End If
 
         Exit Sub
