@@ -40,7 +40,8 @@ Partial Friend Class frmCreate
         oBuffer = BufferedGraphicsManager.Current
         ' The buffer covers the display rectangle. Everything below draws into oPicture, and
         ' nothing reaches the screen until Render.
-        oPicture = oBuffer.Allocate(Form1.Big_Picture.CreateGraphics, Form1.Big_Picture.DisplayRectangle)
+        Dim Target_Graphics As Graphics = Form1.Big_Picture.CreateGraphics
+        oPicture = oBuffer.Allocate(Target_Graphics, Form1.Big_Picture.DisplayRectangle)
         oPicture.Graphics.FillRectangle(White_Brush, New Rectangle(0, 0, Form1.Big_Picture.Width, Form1.Big_Picture.Height))
 
         'determine the scale factor
@@ -524,6 +525,7 @@ Partial Friend Class frmCreate
 
             End If
         Else 'Draw non sweep independent velocity arrows
+            Index = Foil_Data_Count(Airfoil)
             Current_X = CInt((X_Data(Index) - 0.5) * Scale_Factor + Center_X)
             Current_Y = CInt(-V(Index) * Math.Abs(Math.Cos(0.5 * Circle_Theta(Index) - A_O_A - Alpha_Zero(Airfoil)) / Math.Cos(0.5 * Circle_Theta(Index) - Alpha_Zero(Airfoil)) - 1) * Vel_Control_Hold + Temp_Center_Y)
 
@@ -567,7 +569,7 @@ Partial Friend Class frmCreate
 
         ' Shows the buffer on screen. The same buffer is rendered again into the bitmap for the
         ' clipboard.
-        oPicture.Render(Form1.Big_Picture.CreateGraphics)
+        oPicture.Render(Target_Graphics)
         'Render to the screen
 
         'Send picture to the clipboard
@@ -580,9 +582,11 @@ Partial Friend Class frmCreate
             oPicture.Render(g)
             My.Computer.Clipboard.SetImage(bmpThatWeDrawOnto)
         End Using
+        bmpThatWeDrawOnto.Dispose()
 
         ' Release the off screen buffer bitmap.
         oPicture.Dispose()
+        Target_Graphics.Dispose()
 
 
         White_Brush.Dispose()
@@ -602,6 +606,14 @@ Error_Section: 'An Error has occured, save all parameters to file
         ' Falls through to End Sub after saving, so the render, the clipboard copy and
         ' Inviscid_Lift_Pitch do not run on this path.
         SaveAllCreationParametersOnError(File_Name)
+        If bmpThatWeDrawOnto IsNot Nothing Then bmpThatWeDrawOnto.Dispose()
+        oPicture.Dispose()
+        Target_Graphics.Dispose()
+        White_Brush.Dispose()
+        Black_Pen.Dispose()
+        Black_Brush.Dispose()
+        Font_Small.Dispose()
+        Format_Only_Option.Dispose()
         'No Exit Sub here, run down and display error in window if necessary
 
     End Sub
