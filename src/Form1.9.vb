@@ -600,7 +600,7 @@ ErrorHandler:
 
             'Include the pressure moment for this section
 
-            Inviscid_Pitch = Inviscid_Pitch - (Vel2 * ((Control_X(I, L) - XPt) * X_Distance - (Control_Y(I, L) - YPt) * Y_Distance))
+            Inviscid_Pitch = Inviscid_Pitch - (Vel2 * ((Control_X(I, L) - XPt) * X_Distance + (Control_Y(I, L) - YPt) * Y_Distance))
             J = J + 2
         Next I
 

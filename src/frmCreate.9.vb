@@ -39,7 +39,7 @@ Partial Friend Class frmCreate
 			Cl = Cl + (dCp * k)
 			k = X_Data(i_Renamed) - X_Data(i_Renamed + 1)
 			l = Y_Data(i_Renamed) - Y_Data(i_Renamed + 1)
-			Cm = Cm - dCp * (((0.5 * (X_Data(i_Renamed) + X_Data(i_Renamed + 1))) - x_qc) * k - ((0.5 * (Y_Data(i_Renamed) + Y_Data(i_Renamed + 1))) - y_qc) * l)
+			Cm = Cm - dCp * (((0.5 * (X_Data(i_Renamed) + X_Data(i_Renamed + 1))) - x_qc) * k + ((0.5 * (Y_Data(i_Renamed) + Y_Data(i_Renamed + 1))) - y_qc) * l)
 		Next 
 		If Cl <> 0 Then
 			Cl = Cl + (Pi * A_O_A * Cm)
