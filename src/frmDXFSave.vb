@@ -366,6 +366,7 @@ Friend Class frmDXFSave
         Exit Sub
 
 ErrorHandler1:
+        FileClose(1)
         Select Case Err.Number
             ' Only error numbers 1 to 32000 show the file-name message. Any other error exits
             ' without a message.
