@@ -468,6 +468,7 @@ ErrorHandler:
 
         'determine the size of our printing rectangle
         pageSize = New SizeF(CSng(ScaleFactor * tmpBitmap.Width / hRes), CSng(ScaleFactor * tmpBitmap.Height / vRes))
+        tmpBitmap.Dispose()
 
         'set the print graphics InterpolationMode to high quality bicubic interpolation mode
         'for better scaled print output
@@ -491,6 +492,7 @@ ErrorHandler:
 
         'and draw the temp graphics to the figure graphics rectangle
         e.Graphics.DrawImage(tmpBitmap, pageRectangle.Left, pageRectangle.Top, pageSize.Width, pageSize.Height)
+        tmpBitmap.Dispose()
 
         'we wish to print only one page
         e.HasMorePages = False
