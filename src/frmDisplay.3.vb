@@ -7,7 +7,7 @@ Partial Public Class frmDisplay
         Dim FileNum, i As Integer
         Dim myBitmap As New Bitmap(Picture1.Width, Picture1.Height)
 
-        ' Any error jumps to File_Error, which exits silently without saving.
+        ' Any error jumps to File_Error, which tells the user the image was not saved.
         On Error GoTo File_Error
         FileDirNam = ""
         If Form1.mnuGraphVsAlpha.Checked = True Then
@@ -63,6 +63,7 @@ Partial Public Class frmDisplay
             Redraw()
 
             mnuSaveImage.Checked = False
+            myBitmap.Dispose()
             myBitmap = My.Computer.Clipboard.GetImage()
 
             ' The stored data file path for this airfoil is overwritten with the image path.
@@ -98,9 +99,11 @@ Partial Public Class frmDisplay
             My.Computer.Clipboard.Clear()
         End If
 
+        myBitmap.Dispose()
         Exit Sub
 File_Error:
-
+        If myBitmap IsNot Nothing Then myBitmap.Dispose()
+        MsgBox("The image could not be saved: " & Err.Description, MsgBoxStyle.Exclamation)
     End Sub
 
 End Class
