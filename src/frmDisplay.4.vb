@@ -293,6 +293,9 @@ Partial Public Class frmDisplay
 GraphAlphaError:
 
         Call MsgBox("Error number " & Str(Err.Number) & " has occured in the GraphAlpha subroutine." & vbNewLine & "Please report all errors to support@errors.example")
+        FontColor.Dispose()
+        TextFont.Dispose()
+        TextFormat.Dispose()
 
     End Sub
 
