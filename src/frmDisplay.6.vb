@@ -98,8 +98,8 @@ Partial Public Class frmDisplay
 
         start_drag_coef = Drag_Coef(0, 0)
         For airfoil_index = 0 To (Num_Airfoil - 1)
-            max_drag_coef(airfoil_index) = Drag_Coef(0, 0)
-            For control = 1 To Num_Alpha - 1
+            max_drag_coef(airfoil_index) = Drag_Coef(0, airfoil_index)
+            For control = 1 To Num_Alpha
                 If (Drag_Coef(control, airfoil_index) > max_drag_coef(airfoil_index)) Then max_drag_coef(airfoil_index) = Drag_Coef(control, airfoil_index)
                 If (Drag_Coef(control, airfoil_index) < start_drag_coef) Then start_drag_coef = Drag_Coef(control, airfoil_index)
                 ' Setting control to Num_Alpha ends the scan after the angle of maximum lift, so
@@ -211,9 +211,9 @@ Partial Public Class frmDisplay
         ' Above a drag of 0.1, the grid spacing doubles to keep the lines apart.
         If (RightSide > 0.1) Then increment_drag = 0.008
 
-        ' The bound includes one extra increment, so the line at RightSide is still drawn despite
+        ' The bound includes a quarter increment, so the line at RightSide is still drawn despite
         ' accumulated rounding.
-        Do Until (end_drag_coef >= RightSide + increment_drag)
+        Do Until (end_drag_coef > RightSide + increment_drag / 4.0#)
             start_drag_coef = (end_drag_coef - LeftSide) / (RightSide - LeftSide)
             Plot_Vertical_Grid_Line(drawingBuffer, start_drag_coef, end_drag_coef, Upper, Lower, RightSide, LeftSide, 0, 0, 0)
             end_drag_coef = end_drag_coef + increment_drag
@@ -338,6 +338,10 @@ Partial Public Class frmDisplay
         'Plot the error message when the code fails
 ErrorCL:
         MsgBox("Error number " + Str(Err.Number) + " has occured in the GraphPolar subroutine." + vbCrLf + "Please report all errors to support@wingsoft.example")
+        pen_vertical.Dispose()
+        brush.Dispose()
+        font.Dispose()
+        stringFormat1.Dispose()
     End Sub
 
 End Class
