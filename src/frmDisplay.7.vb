@@ -80,9 +80,9 @@ Partial Public Class frmDisplay
                     MsgBox("More forms")
                 End If
 
-                ' A segment is drawn only when both alphas lie in LeftSide..RightSide and the new
-                ' value lies in Lower..Upper. The previous value is checked only against Lower.
-                If (YValue(I - 1) >= Lower And YValue(I) <= Upper And YValue(I) >= Lower And (Alpha(I - 1, J) / Degree) >= LeftSide And (Alpha(I - 1, J) / Degree) <= RightSide) And ((Alpha(I, J) / Degree) >= LeftSide And (Alpha(I, J) / Degree) <= RightSide) Then
+                ' A segment is drawn only when both alphas lie in LeftSide..RightSide and both
+                ' values lie in Lower..Upper.
+                If (YValue(I - 1) <= Upper And YValue(I - 1) >= Lower And YValue(I) <= Upper And YValue(I) >= Lower And (Alpha(I - 1, J) / Degree) >= LeftSide And (Alpha(I - 1, J) / Degree) <= RightSide) And ((Alpha(I, J) / Degree) >= LeftSide And (Alpha(I, J) / Degree) <= RightSide) Then
 
                     drawingBuffer.Graphics.DrawLine(line1, K, L, J1, N)
 
@@ -120,6 +120,8 @@ Partial Public Class frmDisplay
         Circle.Dispose()
         Exit Sub
 PROC_ERR:
+        If Not Line1 Is Nothing Then Line1.Dispose()
+        If Not Circle Is Nothing Then Circle.Dispose()
         MsgBox("Error number " & Str(Err.Number) & " has occured in the Plot_VS_Alpha subroutine." & Chr(13) & Chr(10) & "Please report all errors to support@company.example")
     End Sub
 
