@@ -159,7 +159,8 @@
         Dim Buffer_Context As BufferedGraphicsContext
         Buffer_Context = BufferedGraphicsManager.Current
         Dim Buffer As BufferedGraphics
-        Buffer = Buffer_Context.Allocate(Picture1.CreateGraphics, Picture1.DisplayRectangle)
+        Dim Picture_Graphics As Graphics = Picture1.CreateGraphics
+        Buffer = Buffer_Context.Allocate(Picture_Graphics, Picture1.DisplayRectangle)
 
         ' Filling white first clears the previous frame, including any selection line.
         Buffer.Graphics.FillRectangle(Brush, New Rectangle(0, 0, Picture1.Width, Picture1.Height))
@@ -174,7 +175,7 @@
             GraphPolar(Buffer)
         End If
 
-        Buffer.Render(Picture1.CreateGraphics)
+        Buffer.Render(Picture_Graphics)
         ' While Save or Print is checked, each redraw also puts the chart on the clipboard. The
         ' bitmap is 10 pixels smaller each way, so the right and bottom edges are cut.
         If mnuSaveImage.Checked = True Or mnuPrint.Checked = True Then
@@ -187,6 +188,7 @@
 
         ' Release the memory the buffer object has allocated with dispose 
         Buffer.Dispose()
+        Picture_Graphics.Dispose()
         Brush.Dispose()
     End Sub
     Private Sub Picture1_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles Picture1.MouseMove
