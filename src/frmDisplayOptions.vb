@@ -266,10 +266,10 @@ ErrorHandler:
 		
 		Dim backBrush As New SolidBrush(System.Drawing.Color.White)
 		Dim currentContext As BufferedGraphicsContext = BufferedGraphicsManager.Current
-		Dim memoryGraphics As BufferedGraphics = currentContext.Allocate(Form1.Big_Picture.CreateGraphics(), Form1.Big_Picture.DisplayRectangle)
+		Using targetGraphics As Graphics = Form1.Big_Picture.CreateGraphics(), memoryGraphics As BufferedGraphics = currentContext.Allocate(targetGraphics, Form1.Big_Picture.DisplayRectangle)
 		
 		memoryGraphics.Graphics.FillRectangle(backBrush, New Rectangle(0, 0, Form1.Big_Picture.Width, Form1.Big_Picture.Height))
-		memoryGraphics.Render(Form1.Big_Picture.CreateGraphics())
+		memoryGraphics.Render(targetGraphics)
 		
 		' Big_Picture must be wider and taller than 10 pixels, or the Bitmap constructor throws,
 		' and this Sub has no On Error.
@@ -282,8 +282,9 @@ ErrorHandler:
 			
 			My.Computer.Clipboard.SetImage(image)
 		End Using
+		image.Dispose()
 		
-		memoryGraphics.Dispose()
+		End Using
 		backBrush.Dispose()
 		
 		' The picture box takes its image from the clipboard, so it must be read after SetImage.
