@@ -536,7 +536,7 @@ Err_mnuFileOpen_Click:
         While X_Data(I) < X_Data(I - 1)
             I = I + 1
         End While
-        While I < Foil_Data_Count(Airfoil)
+        While I <= Foil_Data_Count(Airfoil)
             If X_Data(I) <= X_Data(I - 1) Then
                 MsgBox("There is an error in the data at coordinate pair " & FormatNumber(I, 0) _
                        & vbCrLf & "The x coordinate is less than or equal to the coordinates at " _
@@ -590,7 +590,8 @@ Return_Point:
         currentContext = BufferedGraphicsManager.Current
         ' Drawing goes to an off-screen buffer and is shown in one Render call, so the picture box
         ' is never seen half drawn.
-        displayBuffer = currentContext.Allocate(Form1.Big_Picture.CreateGraphics(), Form1.Big_Picture.DisplayRectangle)
+        Dim pictureGraphics As Graphics = Form1.Big_Picture.CreateGraphics()
+        displayBuffer = currentContext.Allocate(pictureGraphics, Form1.Big_Picture.DisplayRectangle)
         displayBuffer.Graphics.FillRectangle(LineColor, New Rectangle(0, 0, Form1.Big_Picture.Width, Form1.Big_Picture.Height))
         'Declares for line thickness and color'
         Dim filPen As Pen
@@ -625,22 +626,24 @@ Return_Point:
             I = I + 1
         End While
 
-        displayBuffer.Render(Form1.Big_Picture.CreateGraphics())
+        displayBuffer.Render(pictureGraphics)
 
         ' The bitmap is 10 pixels smaller than the picture box each way, so the right and bottom
         ' edges of the buffer are cut from the copy.
-        Dim b As New Bitmap(Form1.Big_Picture.Width - 10, Form1.Big_Picture.Height - 10)
-        ' This replaces whatever the user had on the clipboard.
-        My.Computer.Clipboard.Clear()
-        Using g As Graphics = Graphics.FromImage(b)
-            displayBuffer.Render(g)
-            My.Computer.Clipboard.SetImage(b)
+        Using b As New Bitmap(Form1.Big_Picture.Width - 10, Form1.Big_Picture.Height - 10)
+            ' This replaces whatever the user had on the clipboard.
+            My.Computer.Clipboard.Clear()
+            Using g As Graphics = Graphics.FromImage(b)
+                displayBuffer.Render(g)
+                My.Computer.Clipboard.SetImage(b)
+            End Using
         End Using
         'free variables
         displayBuffer.Dispose()
         LineColor.Dispose()
         filPen.Dispose()
 Return_Point:
+        pictureGraphics.Dispose()
     End Sub
 
     ''' <summary>
@@ -719,9 +722,9 @@ Return_Point:
         displayBuffer.FillEllipse(LineColor, New Rectangle(Screen_X - Circle_Screen_Medium / 2,
                                                            Screen_Y - Circle_Screen_Medium / 2,
                                                            Circle_Screen_Medium, Circle_Screen_Medium))
+Return_Point:
         LineColor.Dispose()
         displayBuffer.Dispose()
-Return_Point:
 
     End Sub
 
@@ -1035,6 +1038,7 @@ Err_UpdateCalcs_Click:
                            & "and you may receive a free upgrade.")
                     FileClose(1)
                     ClearAll_DataGridView_Control()
+                    ErrorFlag = True
                     Exit Sub
                 End If
             End While
@@ -1397,9 +1401,10 @@ Err_ReadTilEntitySection:
         Dim I, MaxCount As Integer
         On Error GoTo Err_ReadPolyLineEntity
         Foil_Data_Count(Airfoil) = 0
-        ' Integer assignment rounds the quotient. For 600 vertices, 2.4 + 1 = 3.4 gives a MaxCount
+        ' Int drops the fraction, matching the stride reported by Preliminary_Read. For 600
+        ' vertices, Int(2.4) + 1 gives a MaxCount
         ' of 3, so vertices 1, 4, 7 and so on are kept. A VertexCount of 0 keeps every vertex.
-        MaxCount = VertexCount / 250 + 1
+        MaxCount = Int(VertexCount / 250) + 1
 Continue_Reading:
         ' Skips forward to the next pair with group code 0, which starts an entity.
         While CodeString <> "0"
