@@ -111,11 +111,13 @@ ERROR_HANDLER:
         Dim XMin As Double
         Dim Graphics_Output_Buffer As BufferedGraphicsContext
         Dim Output_Buffer As BufferedGraphics
+        Dim Target_Graphics As Graphics
         Dim Working_Brush_1 As New System.Drawing.SolidBrush(Color.White)
         Dim Line_Pen_2 = New Pen(Color.FromArgb(255, 0, 0, 0), Airfoil_Screen_Width)
 
         Graphics_Output_Buffer = BufferedGraphicsManager.Current
-        Output_Buffer = Graphics_Output_Buffer.Allocate(Form1.Big_Picture.CreateGraphics, Form1.Big_Picture.DisplayRectangle)
+        Target_Graphics = Form1.Big_Picture.CreateGraphics
+        Output_Buffer = Graphics_Output_Buffer.Allocate(Target_Graphics, Form1.Big_Picture.DisplayRectangle)
         Output_Buffer.Graphics.FillRectangle(Working_Brush_1, New Rectangle(0, 0, Form1.Big_Picture.Width, Form1.Big_Picture.Height))
 
         'UPGRADE_WARNING: On Error GoTo statement has a new behavior. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="92AFF3FC-E1B3-475D-B28A-3AF9B97CE1F3"'
@@ -253,7 +255,7 @@ ERROR_HANDLER:
 
         ' The preview is rendered to the screen and then into a bitmap that is put on the
         ' clipboard. mnuHelp_Click reads that bitmap back.
-        Output_Buffer.Render(Form1.Big_Picture.CreateGraphics)
+        Output_Buffer.Render(Target_Graphics)
         Dim tempBM As New Bitmap(Form1.Big_Picture.Width - 10, Form1.Big_Picture.Height - 10)
         My.Computer.Clipboard.Clear()
         Using g1 = Graphics.FromImage(tempBM)
@@ -261,6 +263,8 @@ ERROR_HANDLER:
             My.Computer.Clipboard.SetImage(tempBM)
         End Using
         Output_Buffer.Dispose()
+        Target_Graphics.Dispose()
+        tempBM.Dispose()
         Working_Brush_1.Dispose()
         Line_Pen_2.Dispose()
         Exit Sub
