@@ -118,7 +118,8 @@ ErrorHandler:
         Dim currentContext As BufferedGraphicsContext
         Dim Draw_Buffer As BufferedGraphics
         currentContext = BufferedGraphicsManager.Current
-        Draw_Buffer = currentContext.Allocate(Form1.Big_Picture.CreateGraphics, Form1.Big_Picture.DisplayRectangle)
+        Dim Screen_Graphics As Graphics = Form1.Big_Picture.CreateGraphics
+        Draw_Buffer = currentContext.Allocate(Screen_Graphics, Form1.Big_Picture.DisplayRectangle)
         Draw_Buffer.Graphics.FillRectangle(Draw_Brush, New Rectangle(0, 0, Form1.Big_Picture.Width, Form1.Big_Picture.Height))
 
         On Error GoTo ErrorHandler
@@ -126,6 +127,10 @@ ErrorHandler:
         ' With ErrorFlag set, the name is cleared and nothing is computed or drawn.
         If ErrorFlag = True Then
             Header(Airfoil) = ""
+            Draw_Buffer.Dispose()
+            Screen_Graphics.Dispose()
+            Draw_Brush.Dispose()
+            Draw_Pen.Dispose()
             Exit Sub
         End If
 
@@ -377,7 +382,7 @@ ErrorHandler:
             Screen_X_Old = Screen_X
             Screen_Y_Old = Screen_Y
         Next I
-        Draw_Buffer.Render(Form1.Big_Picture.CreateGraphics)
+        Draw_Buffer.Render(Screen_Graphics)
 
         ' The bitmap is 10 pixels smaller than the picture, so the copied image is cropped on the
         ' right and bottom.
@@ -387,7 +392,9 @@ ErrorHandler:
             Draw_Buffer.Render(Clipboard_Graphics)
             My.Computer.Clipboard.SetImage(bmp)
         End Using
+        bmp.Dispose()
         Draw_Buffer.Dispose()
+        Screen_Graphics.Dispose()
 
         Draw_Brush.Dispose()
         Draw_Pen.Dispose()
@@ -395,6 +402,11 @@ ErrorHandler:
         Exit Sub
 
 ErrorHandler:
+        If bmp IsNot Nothing Then bmp.Dispose()
+        Draw_Buffer.Dispose()
+        Screen_Graphics.Dispose()
+        Draw_Brush.Dispose()
+        Draw_Pen.Dispose()
         Call Form1.SaveAllParametersOnError("frmNACAGenerate6.Calculate")
 
     End Sub
