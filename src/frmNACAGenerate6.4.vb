@@ -805,7 +805,7 @@ LNACA64A:
 		NACA_Thickness_Table(5, 4) = 1.104
 		NACA_Thickness_Table(6, 4) = 1.521
 		NACA_Thickness_Table(7, 4) = 2.095
-		NACA_Thickness_Table(8, 4) = 2.575
+		NACA_Thickness_Table(8, 4) = 2.525
 		NACA_Thickness_Table(9, 4) = 2.879
 		NACA_Thickness_Table(10, 4) = 3.43
 		NACA_Thickness_Table(11, 4) = 3.843
@@ -830,7 +830,7 @@ LNACA64A:
 		NACA_Thickness_Table(5, 5) = 1.225
 		NACA_Thickness_Table(6, 5) = 1.688
 		NACA_Thickness_Table(7, 5) = 2.327
-		NACA_Thickness_Table(8, 5) = 2.905
+		NACA_Thickness_Table(8, 5) = 2.805
 		NACA_Thickness_Table(9, 5) = 3.199
 		NACA_Thickness_Table(10, 5) = 3.813
 		NACA_Thickness_Table(11, 5) = 4.272
