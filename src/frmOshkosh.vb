@@ -93,11 +93,13 @@ L0:
 		Dim preRenderPen As New Pen(Color.FromArgb(255, 0, 0, 0), Airfoil_Screen_Width)
 		Dim Context As BufferedGraphicsContext
 		Dim Myspace As BufferedGraphics
+		Dim Target_Graphics As Graphics
 
 		' **********************************
 		' Begin Graphics Code
 		Context = BufferedGraphicsManager.Current
-		Myspace = Context.Allocate(Form1.Big_Picture.CreateGraphics(), Form1.Big_Picture.DisplayRectangle)
+		Target_Graphics = Form1.Big_Picture.CreateGraphics()
+		Myspace = Context.Allocate(Target_Graphics, Form1.Big_Picture.DisplayRectangle)
 		Myspace.Graphics.FillRectangle(CanvasBrush, New Rectangle(0, 0, Form1.Big_Picture.Width, Form1.Big_Picture.Height))
 
 		' End Graphics Code
@@ -284,7 +286,7 @@ DONT_SAVE_THIS_POINT:
 
 		' **********************************
 		' Begin Graphics Code
-		Myspace.Render(Form1.Big_Picture.CreateGraphics)
+		Myspace.Render(Target_Graphics)
 
 		' The bitmap is 10 pixels smaller each way, so the right and bottom edges are cut from the
 		' clipboard copy.
@@ -297,8 +299,10 @@ DONT_SAVE_THIS_POINT:
 			Myspace.Render(preRenderGraphic)
 			My.Computer.Clipboard.SetImage(Shapes_Buffer)
 		End Using
+		Shapes_Buffer.Dispose()
 
 		Myspace.Dispose()
+		Target_Graphics.Dispose()
 		CanvasBrush.Dispose()
 		preRenderPen.Dispose()
 
