@@ -3,7 +3,7 @@ Option Explicit On
 Friend Class frmResults
 	Inherits System.Windows.Forms.Form
     ''' <summary>
-    ''' Prints the clipboard text, not Text1, on one page only; text that does not fit inside the
+    ''' Prints the text of Text1 on one page only; text that does not fit inside the
     ''' page bounds is cut off.
     ''' </summary>
     Private Sub PrintDocument_PrintPage(sender As Object, e As System.Drawing.Printing.PrintPageEventArgs)
@@ -13,7 +13,9 @@ Friend Class frmResults
         Dim crColor As New Rectangle(frmDisplay.Picture1.Left, 0.5 * printFont.GetHeight, frmDisplay.Picture1.Width, printFont.GetHeight)
         Dim crRectangle As Rectangle = e.PageBounds
 
-        e.Graphics.DrawString(My.Computer.Clipboard.GetText(), printFont, myBrush, crRectangle)
+        e.Graphics.DrawString(Text1.Text, printFont, myBrush, crRectangle)
+        printFont.Dispose()
+        myBrush.Dispose()
 
         e.HasMorePages = False
 
