@@ -1,6 +1,6 @@
 Option Strict Off
 
-''' <summary>Issue 6, jobs 1 to 9: the Create, Edit and Options jobs through Form1's menus.</summary>
+''' <summary>The Create, Edit and Options jobs through Form1's menus.</summary>
 Public Class CreateEditTests
     Implements IDisposable
 

@@ -31,25 +31,27 @@ Public Class FileTests
     End Function
 
     <Theory>
-    <InlineData("mnuFileOpen_Click", "e.dat")>
-    <InlineData("mnuFileOpenXYZ_Click", "e.xyz")>
-    <InlineData("mnuFileOpenDXF_Click", "e.dxf")>
-    Public Sub OpenAndImportLoadThePointsAndKeepTheFolder(Menu As String, FileName As String)
+    <InlineData("mnuFileOpen_Click", "e.dat", 41)>
+    <InlineData("mnuFileOpenXYZ_Click", "e.xyz", 41)>
+    <InlineData("mnuFileOpenDXF_Click", "e.dxf", 41)>
+    <InlineData("mnuFileOpenDXF_Click", "e.dxf", 201)>
+    Public Sub OpenAndImportLoadThePointsAndKeepTheFolder(Menu As String, FileName As String, Count As Integer)
         Dim Dir = NewFolder(), Name = Path.Combine(Dir, FileName)
-        ' An ellipse 6 % thick, from the trailing edge along the lower side and back: 41 points.
-        Dim X = Enumerable.Range(0, 41).Select(Function(I) (0.5 + 0.5 * Math.Cos(I * Math.PI / 20)).ToString("0.000000", Globalization.CultureInfo.InvariantCulture)).ToList()
-        Dim Y = Enumerable.Range(0, 41).Select(Function(I) (-0.06 * Math.Sin(I * Math.PI / 20)).ToString("0.000000", Globalization.CultureInfo.InvariantCulture)).ToList()
-        Dim Lines = Enumerable.Range(0, 41).Select(Function(I) X(I) & " " & Y(I))
+        ' An ellipse 6 % thick, from the trailing edge along the lower side and back. A polyline of
+        ' up to 250 vertices is read whole.
+        Dim X = Enumerable.Range(0, Count).Select(Function(I) (0.5 + 0.5 * Math.Cos(I * 2 * Math.PI / (Count - 1))).ToString("0.000000", Globalization.CultureInfo.InvariantCulture)).ToList()
+        Dim Y = Enumerable.Range(0, Count).Select(Function(I) (-0.06 * Math.Sin(I * 2 * Math.PI / (Count - 1))).ToString("0.000000", Globalization.CultureInfo.InvariantCulture)).ToList()
+        Dim Lines = Enumerable.Range(0, Count).Select(Function(I) X(I) & " " & Y(I))
         If FileName = "e.dat" Then Lines = {"Ellipse"}.Concat(Lines)
         If FileName = "e.xyz" Then Lines = Lines.Select(Function(L) L & " 0")
-        If FileName = "e.dxf" Then Lines = {"0", "SECTION", "2", "ENTITIES", "0", "POLYLINE", "8", "0", "6", "CONTINUOUS", "66", "1"}.Concat(Enumerable.Range(0, 41).SelectMany(Function(I) {"0", "VERTEX", "8", "0", "10", X(I), "20", Y(I), "30", "0"})).Concat({"0", "SEQEND", "0", "ENDSEC", "0", "EOF"})
+        If FileName = "e.dxf" Then Lines = {"0", "SECTION", "2", "ENTITIES", "0", "POLYLINE", "8", "0", "6", "CONTINUOUS", "66", "1"}.Concat(Enumerable.Range(0, Count).SelectMany(Function(I) {"0", "VERTEX", "8", "0", "10", X(I), "20", Y(I), "30", "0"})).Concat({"0", "SEQEND", "0", "ENDSEC", "0", "EOF"})
         File.WriteAllLines(Name, Lines)
         AnswerFile(Name)
         Answer("frmInput", AddressOf AnswerInput)
         Run(Sub() CallPrivate(MainForm, Menu, Nothing, EventArgs.Empty))
         TakeMessages()
-        Assert.Equal(41, Foil_Data_Count(Airfoil))
-        Assert.Equal(0.06, Enumerable.Range(1, 41).Max(Function(I) Air_Foil_Data_Y(I, Airfoil)) / Chord(Airfoil), 4)
+        Assert.Equal(Count, Foil_Data_Count(Airfoil))
+        Assert.Equal(0.06, Enumerable.Range(1, Count).Max(Function(I) Air_Foil_Data_Y(I, Airfoil)) / Chord(Airfoil), 4)
         Assert.Equal(Dir & "/", Airfoil_Directory)
     End Sub
 

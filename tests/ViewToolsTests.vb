@@ -3,7 +3,7 @@ Option Strict Off
 Imports System.Drawing.Printing
 Imports System.Text.RegularExpressions
 
-''' <summary>Issue 6, jobs 10 to 18: wing, views, charts, tables, sections, exit, print, about, registration.</summary>
+''' <summary>The wing, views, charts, tables, sections, exit, print, about and registration jobs.</summary>
 Public Class ViewToolsTests
     ''' <summary>The last picture Display left (sampled pixels), so two drawings can be compared.</summary>
     Private Function Drawn() As Integer()
