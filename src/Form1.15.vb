@@ -1,7 +1,6 @@
 Imports System.ComponentModel
 Imports Microsoft.VisualBasic.FileIO
 Imports Microsoft.VisualBasic.FileIO.FileSystem
-Imports Project1.MathAddOn.Maths
 Imports System.Threading.Thread
 
 Partial Friend Class Form1

@@ -4,7 +4,6 @@ Imports System.Drawing.Drawing2D
 Imports System.Math
 Imports System.Drawing
 Imports System.Drawing.Color
-Imports UIElementExtensions
 Imports System.Security.Cryptography
 
 

@@ -1,8 +1,6 @@
 Option Strict Off
 Option Explicit On
 
-Imports Project1.Graphics_Frm
-Imports Project1.CoefficientsGraphics_Frm
 Imports System.Drawing
 Imports System.Drawing.Printing
 Imports System.Windows.Forms
