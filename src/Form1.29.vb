@@ -6,11 +6,11 @@ Partial Friend Class Form1
         Dim Smooth_X, Velocity_Value, Free_Stream_Value As Double
         Dim X0, X1, Y0, Y1 As Integer
         Dim XC, YC As Integer
-        Dim ABC As System.Drawing.Pen
+        Dim Line_Pen As System.Drawing.Pen
 
-        ABC = New System.Drawing.Pen(System.Drawing.Color.FromArgb(255, 0, 0, 0), Parameter_Screen_Thin_Width + 1)
-        Dim D4 As System.Drawing.Graphics
-        D4 = Big_Picture.CreateGraphics
+        Line_Pen = New System.Drawing.Pen(System.Drawing.Color.FromArgb(255, 0, 0, 0), Parameter_Screen_Thin_Width + 1)
+        Dim Line_Graphics As System.Drawing.Graphics
+        Line_Graphics = Big_Picture.CreateGraphics
 
         On Error GoTo ErrorHandler
         'convert SmoothLast and SmoothFirst to SLs and SLx
@@ -50,13 +50,13 @@ Partial Friend Class Form1
             Y1 = CInt(-(Velocity_Value - 1) * XC + YC)
             If Y1 >= Big_Picture.Height - 1 Then Y1 = Big_Picture.Height - 1
             If Y1 <= 0 Then Y1 = 1
-            D4.DrawLine(ABC, X0, Y0, X1, Y1)
+            Line_Graphics.DrawLine(Line_Pen, X0, Y0, X1, Y1)
             X0 = X1
             Y0 = Y1
         Next I
 ErrorHandler:  'if we dont have any data just forget about it...
-        ABC.Dispose()
-        D4.Dispose()
+        Line_Pen.Dispose()
+        Line_Graphics.Dispose()
     End Sub
 
 
