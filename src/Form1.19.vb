@@ -684,7 +684,7 @@ err_general:
         Dim Image_Extension_Name, New_File_Name As String
 
         Dim I, J As Integer
-        Dim Bit_InitialValue As New Bitmap(Big_Picture.Width, Big_Picture.Height)
+        Dim Saved_Image As New Bitmap(Big_Picture.Width, Big_Picture.Height)
 
         If Foil_Data_Count(Airfoil) = 0 Then GoTo Exit_Save_Image_Click
 
@@ -702,12 +702,12 @@ err_general:
 
         ' The file written is the clipboard image, not the blank bitmap made above. An earlier
         ' save or print clears the clipboard, so the plot is then drawn again to put it back.
-        Bit_InitialValue = My.Computer.Clipboard.GetImage
-        If Bit_InitialValue Is Nothing Then
+        Saved_Image = My.Computer.Clipboard.GetImage
+        If Saved_Image Is Nothing Then
             Display()
-            Bit_InitialValue = My.Computer.Clipboard.GetImage
+            Saved_Image = My.Computer.Clipboard.GetImage
         End If
-        If Bit_InitialValue Is Nothing Then GoTo Exit_Save_Image_Click
+        If Saved_Image Is Nothing Then GoTo Exit_Save_Image_Click
         ' The chosen image path replaces Data_File for the current airfoil.
         Data_File(Airfoil) = CommonDialog1Save.FileName
 
@@ -727,11 +727,11 @@ err_general:
 
         ' FilterIndex is 1-based and follows the order of the filter string: jpg, bmp, gif.
         If CommonDialog1Save.FilterIndex = 1 Then
-            Bit_InitialValue.Save(New_File_Name, System.Drawing.Imaging.ImageFormat.Jpeg)
+            Saved_Image.Save(New_File_Name, System.Drawing.Imaging.ImageFormat.Jpeg)
         ElseIf CommonDialog1Save.FilterIndex = 2 Then
-            Bit_InitialValue.Save(New_File_Name, System.Drawing.Imaging.ImageFormat.Bmp)
+            Saved_Image.Save(New_File_Name, System.Drawing.Imaging.ImageFormat.Bmp)
         ElseIf CommonDialog1Save.FilterIndex = 3 Then
-            Bit_InitialValue.Save(New_File_Name, System.Drawing.Imaging.ImageFormat.Gif)
+            Saved_Image.Save(New_File_Name, System.Drawing.Imaging.ImageFormat.Gif)
         End If
 
         ' After this, GetImage calls return Nothing until the next Display.
