@@ -273,7 +273,7 @@ err_general:
         ' Display.
         My.Computer.Clipboard.Clear()
 
-        e.Graphics.DrawImage(CType(bm2, Drawing.Image), e_rec.Left, e_rec.Top, Image_Size.Width, Image_Size.Height)
+        e.Graphics.DrawImage(bm2, e_rec.Left, e_rec.Top, Image_Size.Width, Image_Size.Height)
         bm2.Dispose()
 
         e.HasMorePages = False
