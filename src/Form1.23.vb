@@ -177,9 +177,8 @@ Partial Friend Class Form1
         ' forward from i, so both start near the smallest X.
         j = i - 1
         'Create a string for the table
-        Dim PercentChord As String
+        Dim Cell As String
         Dim PercentChord1 As String
-        Dim PercentChord2 As String
         Dim DecimalSeparator As String = System.Globalization.NumberFormatInfo.CurrentInfo.NumberDecimalSeparator
 
         If mnuViscous.Checked Then
@@ -207,46 +206,46 @@ Partial Friend Class Form1
             If i <= Foil_Data_Count(Airfoil) Then
                 ' Adding 0.5 maps X from -Chord/2..+Chord/2 to 0..1. For example, X = -2 ft on a 4
                 ' ft chord prints 0.00000.
-                PercentChord = FormatNumber(Air_Foil_Data_X(i, Airfoil) / Chord(Airfoil) + 0.5, 5)
-                Header = Space(2) & PercentChord & Space(1)
-                PercentChord = FormatNumber(Air_Foil_Data_Y(i, Airfoil) / Chord(Airfoil), 5)
+                Cell = FormatNumber(Air_Foil_Data_X(i, Airfoil) / Chord(Airfoil) + 0.5, 5)
+                Header = Space(2) & Cell & Space(1)
+                Cell = FormatNumber(Air_Foil_Data_Y(i, Airfoil) / Chord(Airfoil), 5)
                 ' Non-negative values get a leading space so they line up with values that have a
                 ' minus sign.
-                If Mid(PercentChord, 1, 1) <> "-" Then
-                    PercentChord = " " & PercentChord
+                If Mid(Cell, 1, 1) <> "-" Then
+                    Cell = " " & Cell
                 End If
-                Header = Header & PercentChord & Space(1)
+                Header = Header & Cell & Space(1)
 
                 ' Point i's interpolated value is stored at odd index 2i - 1, and only odd indices
                 ' are read back. Point Foil_Data_Count uses 2N - 1, the last slot filled.
-                PercentChord = FormatNumber(Velocity((2 * i) - 1), 3)
-                If Mid(PercentChord, 1, 1) <> "-" Then
-                    PercentChord = " " & PercentChord
+                Cell = FormatNumber(Velocity((2 * i) - 1), 3)
+                If Mid(Cell, 1, 1) <> "-" Then
+                    Cell = " " & Cell
                 End If
                 ' Pads the front until the decimal point is the 7th character, so the values line
                 ' up on the point. For example, " 12.345" becomes "    12.345", 10 characters
                 ' wide.
-                While Mid(PercentChord, 7, 1) <> DecimalSeparator : PercentChord = " " & PercentChord : End While
-                Header = Header & PercentChord & Space(1)
+                While Mid(Cell, 7, 1) <> DecimalSeparator : Cell = " " & Cell : End While
+                Header = Header & Cell & Space(1)
 
 
-                PercentChord = FormatNumber(0.3048 * Velocity((2 * i) - 1), 3)
-                If Mid(PercentChord, 1, 1) <> "-" Then
-                    PercentChord = " " & PercentChord
+                Cell = FormatNumber(0.3048 * Velocity((2 * i) - 1), 3)
+                If Mid(Cell, 1, 1) <> "-" Then
+                    Cell = " " & Cell
                 End If
-                While Mid(PercentChord, 7, 1) <> DecimalSeparator : PercentChord = " " & PercentChord : End While
-                Header = Header & PercentChord & Space(1)
+                While Mid(Cell, 7, 1) <> DecimalSeparator : Cell = " " & Cell : End While
+                Header = Header & Cell & Space(1)
 
 
-                PercentChord = FormatNumber(Pressure_Coef((2 * i) - 1), 3)
+                Cell = FormatNumber(Pressure_Coef((2 * i) - 1), 3)
                 ' The decimal point goes to the 5th character, with no sign space added first. For
                 ' example, "-1.234" becomes "  -1.234", 8 characters wide.
-                While Mid(PercentChord, 5, 1) <> DecimalSeparator : PercentChord = " " & PercentChord : End While
-                Header = Header & PercentChord & Space(2)
+                While Mid(Cell, 5, 1) <> DecimalSeparator : Cell = " " & Cell : End While
+                Header = Header & Cell & Space(2)
 
                 If mnuViscous.Checked Then
-                    PercentChord = FormatNumber(Boundary_Thickness((2 * i) - 1) / Chord(Airfoil), 8)
-                    Header = Header & PercentChord
+                    Cell = FormatNumber(Boundary_Thickness((2 * i) - 1) / Chord(Airfoil), 8)
+                    Header = Header & Cell
                 End If
 
             Else
@@ -260,38 +259,38 @@ Partial Friend Class Form1
             Header = Header & Space(3)
             If j >= 1 Then
 
-                PercentChord = FormatNumber(Air_Foil_Data_X(j, Airfoil) / Chord(Airfoil) + 0.5, 5)
-                Header = Header & PercentChord & Space(1)
+                Cell = FormatNumber(Air_Foil_Data_X(j, Airfoil) / Chord(Airfoil) + 0.5, 5)
+                Header = Header & Cell & Space(1)
 
 
-                PercentChord = FormatNumber(Air_Foil_Data_Y(j, Airfoil) / Chord(Airfoil), 5)
-                If Mid(PercentChord, 1, 1) <> "-" Then PercentChord = " " & PercentChord
+                Cell = FormatNumber(Air_Foil_Data_Y(j, Airfoil) / Chord(Airfoil), 5)
+                If Mid(Cell, 1, 1) <> "-" Then Cell = " " & Cell
 
-                Header = Header & PercentChord & Space(1)
+                Header = Header & Cell & Space(1)
 
 
-                PercentChord = FormatNumber(Velocity((2 * j) - 1), 3)
-                If Mid(PercentChord, 1, 1) <> "-" Then
-                    PercentChord = " " & PercentChord
+                Cell = FormatNumber(Velocity((2 * j) - 1), 3)
+                If Mid(Cell, 1, 1) <> "-" Then
+                    Cell = " " & Cell
                 End If
-                While Mid(PercentChord, 7, 1) <> DecimalSeparator : PercentChord = " " & PercentChord : End While
-                Header = Header & PercentChord & Space(1)
+                While Mid(Cell, 7, 1) <> DecimalSeparator : Cell = " " & Cell : End While
+                Header = Header & Cell & Space(1)
 
-                PercentChord = FormatNumber(0.3048 * Velocity((2 * j) - 1), 3)
-                If Mid(PercentChord, 1, 1) <> "-" Then
-                    PercentChord = " " & PercentChord
+                Cell = FormatNumber(0.3048 * Velocity((2 * j) - 1), 3)
+                If Mid(Cell, 1, 1) <> "-" Then
+                    Cell = " " & Cell
                 End If
-                While Mid(PercentChord, 7, 1) <> DecimalSeparator : PercentChord = " " & PercentChord : End While
-                Header = Header & PercentChord & Space(1)
+                While Mid(Cell, 7, 1) <> DecimalSeparator : Cell = " " & Cell : End While
+                Header = Header & Cell & Space(1)
 
 
-                PercentChord = FormatNumber(Pressure_Coef((2 * j) - 1), 3)
-                While Mid(PercentChord, 5, 1) <> DecimalSeparator : PercentChord = " " & PercentChord : End While
-                Header = Header & PercentChord & Space(2)
+                Cell = FormatNumber(Pressure_Coef((2 * j) - 1), 3)
+                While Mid(Cell, 5, 1) <> DecimalSeparator : Cell = " " & Cell : End While
+                Header = Header & Cell & Space(2)
 
                 If mnuViscous.Checked Then
-                    PercentChord = FormatNumber(Boundary_Thickness((2 * j) - 1) / Chord(Airfoil), 8)
-                    Header = Header & PercentChord
+                    Cell = FormatNumber(Boundary_Thickness((2 * j) - 1) / Chord(Airfoil), 8)
+                    Header = Header & Cell
                 End If
             End If
             i = i + 1
