@@ -18,8 +18,9 @@ Partial Friend Class Form1
         Dim myBufferedGraphicsContext As BufferedGraphicsContext
         Dim myBufferedGraphics As BufferedGraphics
 
+        Dim Screen_Graphics As Graphics = Big_Picture.CreateGraphics
         myBufferedGraphicsContext = BufferedGraphicsManager.Current
-        myBufferedGraphics = myBufferedGraphicsContext.Allocate(Big_Picture.CreateGraphics, Big_Picture.DisplayRectangle)
+        myBufferedGraphics = myBufferedGraphicsContext.Allocate(Screen_Graphics, Big_Picture.DisplayRectangle)
         myBufferedGraphics.Graphics.FillRectangle(MyBrush, New Rectangle(0, 0, Big_Picture.Width, Big_Picture.Height))
 
         ' Display the header text as well as the user defined data on the plot
@@ -110,7 +111,7 @@ Partial Friend Class Form1
 
         ' The plot is rendered twice, once to the screen and once to a bitmap. Both renders must
         ' happen before the buffer is disposed.
-        myBufferedGraphics.Render(Big_Picture.CreateGraphics)
+        myBufferedGraphics.Render(Screen_Graphics)
         ' The bitmap is 10 pixels smaller each way, so the copy loses the right and bottom edges.
         ' Every redraw replaces whatever was on the clipboard. It is also Big_Picture's Image, so
         ' a repaint that comes after this draw shows this plot, not an older one.
@@ -123,6 +124,7 @@ Partial Friend Class Form1
         Big_Picture.Image = bitmap
 
         myBufferedGraphics.Dispose()
+        Screen_Graphics.Dispose()
         MyBrush.Dispose()
         Exit Sub
 

@@ -2260,7 +2260,8 @@ Err_Renamed:
         Dim MyBuffer As BufferedGraphics
         MyCurrentContext = BufferedGraphicsManager.Current
 
-        MyBuffer = MyCurrentContext.Allocate(Form1.Big_Picture.CreateGraphics, Form1.Big_Picture.DisplayRectangle)
+        Dim Screen_Graphics As Graphics = Form1.Big_Picture.CreateGraphics
+        MyBuffer = MyCurrentContext.Allocate(Screen_Graphics, Form1.Big_Picture.DisplayRectangle)
 
         MyBuffer.Graphics.FillRectangle(Blank_Brush, New Rectangle(0, 0, Form1.Big_Picture.Width, Form1.Big_Picture.Height))
 
@@ -2301,7 +2302,7 @@ Err_Renamed:
 
         End If
 
-        MyBuffer.Render(Form1.Big_Picture.CreateGraphics)
+        MyBuffer.Render(Screen_Graphics)
 
         ' Each frame is also copied to the clipboard, cropped 10 pixels on the right and bottom.
         ' mnuHelp_Click reads it back.
@@ -2311,10 +2312,12 @@ Err_Renamed:
             MyBuffer.Render(SaveAsBitmap_Graphic)
             My.Computer.Clipboard.SetImage(Save_As_Bitmap)
         End Using
+        Save_As_Bitmap.Dispose()
 
         Blue_Brush.Dispose()
         Blank_Brush.Dispose()
         MyBuffer.Dispose()
+        Screen_Graphics.Dispose()
 
         Exit Sub
 

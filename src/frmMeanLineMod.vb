@@ -336,7 +336,8 @@ ErrorHandler:
 
         'Create Graphics Object - ofScreen Buffer, add two primative drawing shapes
 
-        myBufferedGraphics = myBufferedGraphicsContext.Allocate(Form1.Big_Picture.CreateGraphics(), Form1.Big_Picture.DisplayRectangle)
+        Dim Screen_Graphics As Graphics = Form1.Big_Picture.CreateGraphics()
+        myBufferedGraphics = myBufferedGraphicsContext.Allocate(Screen_Graphics, Form1.Big_Picture.DisplayRectangle)
         myRectangle = New Rectangle(0, 0, Form1.Big_Picture.Width, Form1.Big_Picture.Height)
         myBrush = New SolidBrush(System.Drawing.Color.White)
         myBufferedGraphics.Graphics.FillRectangle(myBrush, myRectangle)
@@ -520,7 +521,7 @@ ErrorHandler:
         Next nP
 
         'RENDER
-        myBufferedGraphics.Render(Form1.Big_Picture.CreateGraphics())
+        myBufferedGraphics.Render(Screen_Graphics)
 
         Dim myBitmap As Bitmap
 
@@ -532,11 +533,13 @@ ErrorHandler:
             myBufferedGraphics.Render(thegraphics)
             My.Computer.Clipboard.SetImage(myBitmap)
         End Using
+        myBitmap.Dispose()
 
 
         myPen.Dispose()
         myBrush.Dispose()
         myBufferedGraphics.Dispose()
+        Screen_Graphics.Dispose()
 
         Exit Sub
 
