@@ -85,9 +85,15 @@ Public Class CreateEditTests
     <Fact>
     Public Sub InverseDesignCreatesA91PointSectionAndASlopeChangesTheDesignCl()
         Dim Count As Integer, Before As String = "", After As String = "", Design As String = ""
+        Dim Sample_Zero_Lift As Double
         Begin()
         Answer("frmCreate", Sub(F)
                                 Dim Dialog = CType(F, frmCreate)
+                                ' The stored non-symmetric sample is created again with the zero-lift angle it holds.
+                                Dialog.mnuAirfoilDefault2_Click(Nothing, EventArgs.Empty)
+                                Dialog.Create_Button.PerformClick()
+                                Sample_Zero_Lift = Alpha_Zero(Airfoil)
+                                Dialog.mnuAirfoilDefault1_Click(Nothing, EventArgs.Empty)
                                 Dialog.Create_Button.PerformClick()
                                 Count = Foil_Data_Count(Airfoil)
                                 Dialog.mnuSymmetric_Click(Nothing, EventArgs.Empty)
@@ -99,6 +105,7 @@ Public Class CreateEditTests
                                 Dialog.UpdateCalcs.PerformClick()
                             End Sub)
         Run(Sub() MainForm.mnuCreate_Click(Nothing, EventArgs.Empty))
+        Assert.Equal(0.0400988, Sample_Zero_Lift, 6)
         Assert.Equal(91, Count)
         Assert.Equal(91, Foil_Data_Count(Airfoil))
         Assert.Equal("Lift Coef" & vbCrLf & "0.000", Before)
