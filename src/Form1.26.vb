@@ -20,6 +20,7 @@ Partial Friend Class Form1
 		Dim Temp_String, Temp_String1 As String
         Dim Temp_String0 As String
 		Dim X As Integer
+		Dim DecimalSeparator As String = System.Globalization.NumberFormatInfo.CurrentInfo.NumberDecimalSeparator
 		
 		
         ' Any runtime error, including a failed write or a negative padding width, jumps to
@@ -316,7 +317,7 @@ Partial Friend Class Form1
                             If Mid(Temp_String, 1, 1) <> "-" Then Temp_String = " " & Temp_String
                             ' Left-pads until the decimal point sits at position 7, so the value
                             ' fills 9 characters. For example " 12.34" becomes "    12.34".
-                            Do Until Mid(Temp_String, 7, 1) = Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator
+                            Do Until Mid(Temp_String, 7, 1) = DecimalSeparator
                                 Temp_String = " " & Temp_String
                             Loop
                             Temp_String0 = Temp_String0 & Temp_String & Space(1)
@@ -325,14 +326,14 @@ Partial Friend Class Form1
                             If Mid(Temp_String, 1, 1) <> "-" Then Temp_String = " " & Temp_String
                             ' Same padding rule with the decimal point at position 6, giving 8
                             ' characters for the m/sec value.
-                            Do Until Mid(Temp_String, 6, 1) = Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator
+                            Do Until Mid(Temp_String, 6, 1) = DecimalSeparator
                                 Temp_String = " " & Temp_String
                             Loop
                             Temp_String0 &= Temp_String
                             Temp_String = FormatNumber(Press_Coef(2 * m - 1, p, k), 3)
                             ' Pressure coefficient gets no sign space. Padding puts the decimal
                             ' point at position 5, so the value fills 8 characters.
-                            Do Until Mid(Temp_String, 5, 1) = Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator
+                            Do Until Mid(Temp_String, 5, 1) = DecimalSeparator
                                 Temp_String = " " & Temp_String
                             Loop
                             Temp_String0 &= Temp_String
