@@ -1216,7 +1216,7 @@ Last_Separation:
             'that connects the last point found with the trailing edge value
             'out to where those points fall on the flow line.
 
-            Ratio = (BL_Thickness(Last) - BL_Thickness(J - I)) / Math.Abs(Airfoil_Surface(Last, L) - Airfoil_Surface(J, L))
+            Ratio = (BL_Thickness(Last) - BL_Thickness(J - I)) / Math.Abs(Airfoil_Surface(Last, L) - Airfoil_Surface(J - I, L))
 
             Do Until (J = Last)
                 BL_Thickness(J) = BL_Thickness(J - I) + (Ratio * Math.Abs(Airfoil_Surface(J, L) - Airfoil_Surface(J - I, L)))

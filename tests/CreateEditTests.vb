@@ -227,8 +227,15 @@ Public Class CreateEditTests
         Assert.InRange(Slope, 0.85 * 2 * Pi, 1.15 * 2 * Pi)
         Assert.Equal(0, Lift_Coef(8, 0), 3)
         Assert.Equal(Viscous, Drag_Coef(10, 0) > 0)
-        ' Compressibility is applied in viscous mode only. 400 ft/sec is Mach 0.36 at sea level.
         If Not Viscous Then Return
+        ' At the top angle the upper surface separates before its end, and from the last point
+        ' reached the thickness runs on one straight line to the trailing value.
+        Dim Last = 2 * Foil_Data_Count(0) - 1
+        Dim Lost = Enumerable.Range(1, Last).First(Function(N) Airfoil_Surface(N, 0) > Upper_Separation_Length(Num_Alpha, 0))
+        Dim Rise = Function(N As Integer) (Boundary_Thickness(N, Num_Alpha, 0) - Boundary_Thickness(Lost - 1, Num_Alpha, 0)) / (Airfoil_Surface(N, 0) - Airfoil_Surface(Lost - 1, 0))
+        Assert.InRange(Lost, 2, Last - 2)
+        Assert.InRange(Rise(Last - 1) / Rise(Last), 0.999, 1.001)
+        ' Compressibility is applied in viscous mode only. 400 ft/sec is Mach 0.36 at sea level.
         Answer("frmReynoldsNumberCalculator", Sub(F)
                                                   CType(F, frmReynoldsNumberCalculator).Velocity_Calculation.Checked = True
                                                   Scroll(F, "Number_Bar_Change", 8000)
