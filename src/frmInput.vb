@@ -822,6 +822,9 @@ Return_Point:
         Else
             Exit Sub
         End If
+        ' A value typed in a row past the last point makes that row the last point, so points
+        ' typed into the blank grid are counted.
+        If DataGridView1.CurrentRow.Index + 1 > Foil_Data_Count(Airfoil) Then Foil_Data_Count(Airfoil) = DataGridView1.CurrentRow.Index + 1
 
         If DataGridView1.CurrentCell.ColumnIndex = 0 Then
             ' Only a changed value is stored and redrawn. An equal value falls through and the row

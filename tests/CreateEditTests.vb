@@ -114,13 +114,17 @@ Public Class CreateEditTests
     End Sub
 
     <Theory>
-    <InlineData(False)>
-    <InlineData(True)>
-    Public Sub EditCoordinateDataReachesTheAirfoilOnOk(DeleteAll As Boolean)
+    <InlineData(False, False)>
+    <InlineData(True, False)>
+    <InlineData(True, True)>
+    Public Sub EditCoordinateDataReachesTheAirfoilOnOk(DeleteAll As Boolean, TypeBack As Boolean)
         Begin()
         Fresh()
         Dim X = Enumerable.Range(1, 51).Select(Function(I) Air_Foil_Data_X(I, Airfoil) / Chord(Airfoil) + 0.5).ToList()
         Dim Y = Ys().ToList(), Name = Header(Airfoil)
+        ' The section as the edits below leave it.
+        Dim EditedX As New List(Of Double)(X), EditedY As New List(Of Double)(Y)
+        EditedX.Insert(5, 0.9) : EditedY.Insert(5, -0.01) : EditedX.RemoveAt(29) : EditedY.RemoveAt(29)
         Answer("frmInput", Sub(F)
                                Dim Dialog = CType(F, frmInput), Grid = Dialog.DataGridView1
                                Dim Edit = Sub(Column As Integer, Row As Integer, Value As Double)
@@ -137,16 +141,23 @@ Public Class CreateEditTests
                                Grid.CurrentCell = Grid.Item(0, 29)
                                Dialog.DeleteLine.PerformClick()
                                If DeleteAll Then Dialog.DeleteAll.PerformClick()
+                               ' Into the blank grid the edited section is typed again, point by point.
+                               If TypeBack Then
+                                   For R = 0 To 50
+                                       Edit(0, R, EditedX(R))
+                                       Edit(1, R, EditedY(R))
+                                   Next
+                               End If
                                Dialog.Airfoil_Name.Text = "Edited"
                                Dialog.UpdateCalcs.PerformClick()
                            End Sub)
         Run(Sub() CallPrivate(MainForm, "mnuEditCoordinateData_Click", Nothing, EventArgs.Empty))
-        If Not DeleteAll Then
-            X.Insert(5, 0.9) : Y.Insert(5, -0.01) : X.RemoveAt(29) : Y.RemoveAt(29)
+        If Not DeleteAll Or TypeBack Then
+            X = EditedX : Y = EditedY
         End If
         Assert.DoesNotContain(TakeMessages(), Function(M) M.StartsWith("Only numeric"))
         Assert.Equal(51, Foil_Data_Count(Airfoil))
-        Assert.Equal(If(DeleteAll, Name, "Edited"), Header(Airfoil))
+        Assert.Equal(If(DeleteAll And Not TypeBack, Name, "Edited"), Header(Airfoil))
         For I = 1 To 51
             Assert.Equal(X(I - 1), Air_Foil_Data_X(I, Airfoil) / Chord(Airfoil) + 0.5, 6)
             Assert.Equal(Y(I - 1), Air_Foil_Data_Y(I, Airfoil) / Chord(Airfoil), 6)
