@@ -180,11 +180,11 @@ Partial Friend Class frmFlap
 
         Hinge_Xc.Text = "x/c = " & FormatNumber(Hinge_X(Airfoil) / Chord(Airfoil) + 0.5, 3)
 
-        ' A scroll bar reaches at most Maximum - LargeChange + 1. Type 7 therefore gets values 300
-        ' to 900, shown as -30 to -90 degrees. Other types get 0 to 600, shown as +30 to -30
-        ' degrees.
+        ' A scroll bar reaches at most Maximum - LargeChange + 1. Type 7 therefore gets values 0
+        ' to 900, shown as 0 to -90 degrees, the zero or negative angles that Type_7_Click allows.
+        ' Other types get 0 to 600, shown as +30 to -30 degrees.
         If Flap_Type(Airfoil) = 7 Then
-            Rotation_Angle_Bar.Minimum = 300
+            Rotation_Angle_Bar.Minimum = 0
             Rotation_Angle_Bar.Maximum = 900 + Rotation_Angle_Bar.LargeChange - 1
         Else
             Rotation_Angle_Bar.Minimum = 0
@@ -192,8 +192,12 @@ Partial Friend Class frmFlap
         End If
 
         ' The bar runs opposite to the angle, so up on the bar is a larger angle. Example: 12.5
-        ' degrees gives 175.
-        Rotation_Angle_Bar.Value = (30 - Flap_Angle(Airfoil)) * 10
+        ' degrees gives 175. Type 7 maps -10 × angle, as its Scroll does, so -45 gives 450.
+        If Flap_Type(Airfoil) = 7 Then
+            Rotation_Angle_Bar.Value = -Flap_Angle(Airfoil) * 10
+        Else
+            Rotation_Angle_Bar.Value = (30 - Flap_Angle(Airfoil)) * 10
+        End If
 
         ' BreakPoint_X and Hinge_Y are converted here from x/c and y/c fractions to chord units,
         ' the same units as Hinge_X. Example: BreakPoint_X 0.7 with Chord 2 gives 0.4.
@@ -677,12 +681,17 @@ Err_Renamed:
 			
 			' For the "Simple Flap" type the hinge is held at least 1% chord below the bottom
 			' surface at the hinge x. Example: bottom y of -0.03 chord gives a limit of -0.04
-			' chord, and the bar is set to 40 (y/c -0.040). Only the scroll bar moves here.
-			' Hinge_Y(Airfoil) and the Hinge_Yc label are left as they are, and setting Value does
-			' not raise Scroll.
+			' chord, and the bar is set to 40 (y/c -0.040). For type 7 Hinge_Y(Airfoil) and the
+			' Hinge_Yc label follow the bar. Setting Value does not raise Scroll.
 			Hinge_Y_Hold = Hinge_Y_Hold - 0.01 * Chord(Airfoil)
 			
-			If Hinge_Y_Hold <= Hinge_Y(Airfoil) Then Hinge_Y_Bar.Value = -Hinge_Y_Hold / Chord(Airfoil) * 1000
+			If Hinge_Y_Hold <= Hinge_Y(Airfoil) Then
+				Hinge_Y_Bar.Value = -Hinge_Y_Hold / Chord(Airfoil) * 1000
+				If Flap_Type(Airfoil) = 7 Then
+					Hinge_Y(Airfoil) = Hinge_Y_Hold
+					Hinge_Yc.Text = "y/c = " & FormatNumber(-Hinge_Y_Bar.Value / 1000, 3)
+				End If
+			End If
 			
 			Bottom_Surface_Minimum_Radius()
 			

@@ -127,6 +127,28 @@ Public Class SlipTests
     End Sub
 
     <Fact>
+    Public Sub SimpleFlapHoldsItsHingeBelowTheSurfaceAndReopensAtItsAngle()
+        Dim Hinge As Double, Held, Bar As Integer
+        Start()
+        Fresh()
+        Answer("frmFlap", Sub(F)
+                              Dim Dialog = CType(F, frmFlap)
+                              ' The y bar starts on the chord line, above the bottom surface.
+                              Dialog.Type_7.PerformClick()
+                              Hinge = Hinge_Y(Airfoil) / Chord(Airfoil)
+                              Held = Dialog.Hinge_Y_Bar.Value
+                              Scroll(F, "Rotation_Angle_Bar_Change", 450)
+                              Dialog.UpdateCalcs.PerformClick()
+                          End Sub)
+        Run(Sub() MainForm.mnuFlap_Click(Nothing, EventArgs.Empty))
+        InFlapDialog(Sub(Dialog) Bar = Dialog.Rotation_Angle_Bar.Value)
+        Assert.True(Held > 0)
+        Assert.Equal(-Held / 1000, Hinge, 3)
+        ' -45 degrees.
+        Assert.Equal(450, Bar)
+    End Sub
+
+    <Fact>
     Public Sub MeanLineOkKeepsTheSectionHeight()
         Start()
         Fresh()
