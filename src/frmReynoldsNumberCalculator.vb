@@ -187,19 +187,18 @@ Friend Class frmReynoldsNumberCalculator
         If Reynold_For_Input >= 20000 And Reynold_For_Input <= 20000000 Then
             Reynolds(0, 0) = Reynold_For_Input
             Free_Stream(0, 0) = Reynolds(0, 0) * Viscosity / (Rho * Chord(0))
-            If Reynolds_Number_Calculation.Checked Then
-                ' Reynolds and Free_Stream are already stored when this runs. If the scaled value
-                ' falls outside the bar range, the assignment raises and the labels below keep
-                ' their old text.
-                Number_Bar.Value = Reynolds(0, 0) / 2000
-            Else
-                Number_Bar.Value = Free_Stream(0, 0) * 20
-            End If
             Reynold.Text = FormatNumber(Reynolds(0, 0), 0)
             Free_Stream_Velocity.Text = FormatNumber(Free_Stream(0, 0), 1) & " ft/sec"
             MPH.Text = FormatNumber(Free_Stream(0, 0) * 3600 / 5280, 1) & " miles/hour"
             MPS.Text = FormatNumber(Free_Stream(0, 0) * 0.3048, 1) & " m/sec"
             MachNumber.Text = FormatNumber(Free_Stream(0, 0) / ((2403.0835) * (Temperature + 459.688)) ^ 0.5, 3)
+            If Reynolds_Number_Calculation.Checked Then
+                ' The labels already show the stored values. A speed above the velocity bar's
+                ' 500 ft/sec makes the assignment raise, and the bar keeps its old place.
+                Number_Bar.Value = Reynolds(0, 0) / 2000
+            Else
+                Number_Bar.Value = Free_Stream(0, 0) * 20
+            End If
         Else
             MsgBox("The allowable range is between" & vbCrLf & " 20000 and 20000000.")
         End If

@@ -149,6 +149,25 @@ Public Class SlipTests
     End Sub
 
     <Fact>
+    Public Sub ReynoldsNumberTypedInSpeedModeShowsWhatIsStored()
+        Dim Shown() As String = Nothing
+        Start()
+        Fresh()
+        ' 20,000,000 on the 4 ft chord is about 790 ft/sec, beyond the speed bar's 500.
+        Answer("frmReynoldsNumberCalculator", Sub(F)
+                                                  Dim Dialog = CType(F, frmReynoldsNumberCalculator)
+                                                  Dialog.Velocity_Calculation.Checked = True
+                                                  TypeIn("20000000")
+                                                  CallPrivate(F, "Reynold_Click", F, EventArgs.Empty)
+                                                  Shown = {Dialog.Reynold.Text, Dialog.Free_Stream_Velocity.Text}
+                                                  Dialog.Cancel.PerformClick()
+                                              End Sub)
+        Run(Sub() MainForm.mnuReynoldsNumber_Click(Nothing, EventArgs.Empty))
+        Assert.Equal(FormatNumber(20000000, 0), Shown(0))
+        Assert.StartsWith("78", Shown(1))
+    End Sub
+
+    <Fact>
     Public Sub MeanLineOkKeepsTheSectionHeight()
         Start()
         Fresh()
