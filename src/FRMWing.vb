@@ -24,6 +24,8 @@ Friend Class frmWing
     Dim Temp_Airfoil_Y(2 * 125 + 1) As Double
     Dim Num_Airfoil_Save As Integer
     Dim MSL_Save As Double
+    Dim Rho_Save As Double
+    Dim Viscosity_Save As Double
     Dim WingSpan_Save As Double
     Dim GrossWeight_Save As Double
     Dim MaxSpeed_Save As Double
@@ -68,6 +70,8 @@ Friend Class frmWing
         ' normalised data.
         Num_Airfoil_Save = Num_Airfoil
         MSL_Save = MSL
+        Rho_Save = Rho
+        Viscosity_Save = Viscosity
         WingSpan_Save = WingSpan
         GrossWeight_Save = GrossWeight
         MaxSpeed_Save = MaxSpeed
@@ -1025,6 +1029,8 @@ ErrorExit:
         ' original airfoil count.
         Num_Airfoil = Num_Airfoil_Save
         MSL = MSL_Save
+        Rho = Rho_Save
+        Viscosity = Viscosity_Save
         WingSpan = WingSpan_Save
         GrossWeight = GrossWeight_Save
         MaxSpeed = MaxSpeed_Save

@@ -11,6 +11,8 @@ Friend Class frmConstantLift
 	Dim Air_Foil_Data_X_Save(250, 2) As Double
 	Dim Air_Foil_Data_Y_Save(250, 2) As Double
 	Dim MSL_Save As Double
+	Dim Rho_Save As Double
+	Dim Viscosity_Save As Double
 	Dim Mach_Save As Double
 	Dim Chord_Save(2) As Double
 	Dim Reynolds_Save(30, 2) As Double
@@ -52,6 +54,8 @@ Friend Class frmConstantLift
         Me.Left = Form1.Left + 20
         'save original settings
         MSL_Save = MSL
+        Rho_Save = Rho
+        Viscosity_Save = Viscosity
 
         For Counter1 = 0 To Num_Airfoil - 1
             Chord_Save(Counter1) = Chord(Counter1)
@@ -529,6 +533,8 @@ ErrHandler:
         Recalculation_Flag = False
         Call BlankDisplay()
         MSL = MSL_Save
+        Rho = Rho_Save
+        Viscosity = Viscosity_Save
         ' Puts back the values from before the dialog opened, including Reynolds, which this
         ' dialog never writes.
         For Counter1 = 0 To Num_Airfoil - 1

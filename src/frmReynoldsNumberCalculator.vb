@@ -21,6 +21,8 @@ Friend Class frmReynoldsNumberCalculator
     Private Reynolds_Save(30, 2) As Double
 	Private Free_Stream_Save(30, 2) As Double
 	Private Temperature As Double
+	Private Rho_Save As Double
+	Private Viscosity_Save As Double
     Public Sub mnuHelp_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuHelp.Click
         Form1.Big_Picture.Image = My.Computer.Clipboard.GetImage
 
@@ -44,6 +46,8 @@ Friend Class frmReynoldsNumberCalculator
         On Error GoTo [Continue]
         MSL_Save = MSL
         Mach_Save = Mach
+        Rho_Save = Rho
+        Viscosity_Save = Viscosity
         For j = 0 To Num_Airfoil - 1
             Chord_Save(j) = Chord(j)
             For i = 0 To Num_Alpha
@@ -575,11 +579,11 @@ Friend Class frmReynoldsNumberCalculator
         Dim I As Integer
         Dim J As Integer
         Recalculation_Flag = False
-        ' Rho and Viscosity are not among the saved values, so they keep what the last altitude
-        ' change set.
         Call BlankDisplay()
         MSL = MSL_Save
         Mach = Mach_Save
+        Rho = Rho_Save
+        Viscosity = Viscosity_Save
         For J = 0 To Num_Airfoil - 1
             Chord(J) = Chord_Save(J)
             For I = 0 To Num_Alpha

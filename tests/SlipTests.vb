@@ -148,6 +148,30 @@ Public Class SlipTests
         Assert.Equal(450, Bar)
     End Sub
 
+    <Theory>
+    <InlineData("frmReynoldsNumberCalculator", 10000)>
+    <InlineData("frmWing", 22000)>
+    <InlineData("frmConstantLift", 10000)>
+    Public Sub AltitudeChangedThenCancelledKeepsTheAir(Dialog As String, Bar As Integer)
+        Start()
+        Fresh()
+        Dim Air = {Rho, Viscosity}
+        ' 10,000 ft on each dialog's altitude bar.
+        Answer(Dialog, Sub(F)
+                           Scroll(F, "Altitude_Bar_Change", Bar)
+                           CallByName(F, "Cancel", CallType.Get).PerformClick()
+                       End Sub)
+        Run(Sub()
+                Select Case Dialog
+                    Case "frmReynoldsNumberCalculator" : MainForm.mnuReynoldsNumber_Click(Nothing, EventArgs.Empty)
+                    Case "frmWing" : MainForm.mnuWing_Click(Nothing, EventArgs.Empty)
+                    Case Else : MainForm.mnuConstantLift_Click(Nothing, EventArgs.Empty)
+                End Select
+            End Sub)
+        ReynoldsNumberMode()
+        Assert.Equal(Air, {Rho, Viscosity})
+    End Sub
+
     <Fact>
     Public Sub ReynoldsNumberTypedInSpeedModeShowsWhatIsStored()
         Dim Shown() As String = Nothing
