@@ -205,6 +205,13 @@ Create_Button_Click_Error:
 		Dy0DStot = (Y_Temp(2) - Y_Temp(1)) / (Theta_X(2) - Theta_X(1))
 		DyNDStot = (Y_Temp(Spline_Count) - Y_Temp(Spline_Count - 1)) / (Theta_X(Spline_Count) - Theta_X(Spline_Count - 1))
 		
+		' Spline_Fit reads Spline_X and Spline_Y, so the heights against Theta are fitted there.
+		For J = 1 To Spline_Count
+			Spline_X(J) = Theta_X(J)
+			Spline_Y(J) = Y_Temp(J)
+		Next J
+		Form1.Clamped_Spline_Coefficients(Spline_Count, Dy0DStot, DyNDStot)
+		
 		If ErrorFlag Then
             MsgBox("There is an error in the calculation of spline coefficients." & vbCrLf & "Execution terminating.")
             Exit Sub
@@ -243,6 +250,7 @@ Calculate_Spline_Coefficients_Error:
         For j = (Add_New_Points - 1) To 2 Step -1
             Theta = Theta + Delta_Theata
             Add_New_X(j) = Chord(Airfoil) * (0.5 * (1 + Math.Cos(Theta)) - 0.5)
+            Add_New_Y(j) = Form1.Spline_Fit(Spline_Count, Theta) * Chord(Airfoil)
         Next j
 
         'Delete those points inside the body, first locate first output point.
@@ -268,6 +276,7 @@ Calculate_Spline_Coefficients_Error:
             Else
                 Theta = Math.Atan(-Theta_Temp / (Math.Sqrt(-Theta_Temp * Theta_Temp + 1))) + 2 * Math.Atan(1)
             End If
+            Add_New_Y(j) = Form1.Spline_Fit(Spline_Count, Theta) * Chord(Airfoil)
         Next j
 
         'Now, do the lower surface of the new airfoil.
@@ -292,6 +301,7 @@ Calculate_Spline_Coefficients_Error:
                 Theta = Math.Atan(-Theta_Temp / (Math.Sqrt(-Theta_Temp * Theta_Temp + 1))) + 2 * Math.Atan(1)
             End If
             Theta = 2 * Pi - Theta
+            Add_New_Y(j) = Form1.Spline_Fit(Spline_Count, Theta) * Chord(Airfoil)
         Next j
 
         Exit Sub
