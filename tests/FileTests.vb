@@ -5,7 +5,7 @@ Public Class FileTests
     Private Shared Sub AnswerFile(Name As String)
         Answer("DialogForm", Sub(F)
                                  CType(FileDialogPart(F, "fileNameComboBox"), ComboBox).Text = Name
-                                 CType(FileDialogPart(F, "openSaveButton"), Button).PerformClick()
+                                 ClickFileDialog(F, "openSaveButton")
                              End Sub)
     End Sub
 
@@ -37,6 +37,7 @@ Public Class FileTests
     <InlineData("mnuFileOpenDXF_Click", "e.dxf", 201)>
     Public Sub OpenAndImportLoadThePointsAndKeepTheFolder(Menu As String, FileName As String, Count As Integer)
         Dim Dir = NewFolder(), Name = Path.Combine(Dir, FileName)
+        Fresh()
         ' An ellipse 6 % thick, from the trailing edge along the lower side and back. A polyline of
         ' up to 250 vertices is read whole.
         Dim X = Enumerable.Range(0, Count).Select(Function(I) (0.5 + 0.5 * Math.Cos(I * 2 * Math.PI / (Count - 1))).ToString("0.000000", Globalization.CultureInfo.InvariantCulture)).ToList()

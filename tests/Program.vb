@@ -149,6 +149,26 @@ Friend Module Steps
         Return GetType(FileDialog).GetField(Name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Dialog)
     End Function
 
+    ''' <summary>
+    ''' Clicks a button of Mono's file dialog. Closing the dialog stops its thumbnail thread, which
+    ''' holds a lock while it waits for this thread, so the lock is taken first, or the click waits
+    ''' for the next poll.
+    ''' </summary>
+    Public Sub ClickFileDialog(F As Form, Name As String)
+        Dim View = FileDialogPart(F, "mwfFileView")
+        Dim Creator = View.GetType().GetField("thumbCreator", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(View)
+        Dim Thumbnails = If(Creator Is Nothing, New Object, Creator.GetType().GetField("lockobject", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Creator))
+        If Not Monitor.TryEnter(Thumbnails) Then
+            Answer(F.GetType().Name, Sub(Again) ClickFileDialog(Again, Name))
+            Return
+        End If
+        Try
+            CType(FileDialogPart(F, Name), Button).PerformClick()
+        Finally
+            Monitor.Exit(Thumbnails)
+        End Try
+    End Sub
+
     ''' <summary>Create > NACA 4 and 5 digit with the dialog's values as they stand, then OK.</summary>
     Public Sub CreateNaca4()
         Answer("frmNACAGenerate4", Sub(F) CType(F, frmNACAGenerate4).UpdateCalcs.PerformClick())

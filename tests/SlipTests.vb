@@ -315,7 +315,7 @@ Public Class SlipTests
         Answer("frmInput", Sub(F) CType(F, frmInput).Cancel.PerformClick())
         Run(Sub() CallPrivate(MainForm, "mnuEditCoordinateData_Click", Nothing, EventArgs.Empty))
         Run(Sub() MainForm.mnuResetAll_Click(Nothing, EventArgs.Empty))
-        Answer("DialogForm", Sub(F) CType(FileDialogPart(F, "cancelButton"), Button).PerformClick())
+        Answer("DialogForm", Sub(F) ClickFileDialog(F, "cancelButton"))
         Run(Sub() CallPrivate(MainForm, "mnuFileOpen_Click", Nothing, EventArgs.Empty))
         TakeMessages()
         Assert.Equal(0, Foil_Data_Count(0))
