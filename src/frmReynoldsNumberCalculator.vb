@@ -196,9 +196,9 @@ Friend Class frmReynoldsNumberCalculator
             MPH.Text = FormatNumber(Free_Stream(0, 0) * 3600 / 5280, 1) & " miles/hour"
             MPS.Text = FormatNumber(Free_Stream(0, 0) * 0.3048, 1) & " m/sec"
             MachNumber.Text = FormatNumber(Free_Stream(0, 0) / ((2403.0835) * (Temperature + 459.688)) ^ 0.5, 3)
+            ' The labels already show the stored values. A speed above the velocity bar's 500
+            ' ft/sec makes the assignment below raise, and the bar keeps its old place.
             If Reynolds_Number_Calculation.Checked Then
-                ' The labels already show the stored values. A speed above the velocity bar's
-                ' 500 ft/sec makes the assignment raise, and the bar keeps its old place.
                 Number_Bar.Value = Reynolds(0, 0) / 2000
             Else
                 Number_Bar.Value = Free_Stream(0, 0) * 20
