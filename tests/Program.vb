@@ -92,6 +92,8 @@ Friend Module Program
                 If Buttons.Count > 0 Then Buttons(0).PerformClick() Else F.Close()
                 Continue For
             End If
+            ' A dialog is answered once its Load has ended and it has been shown.
+            If Not CBool(GetType(Form).GetField("shown_raised", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(F)) Then Continue For
             Dim Handler As Action(Of Form) = Nothing
             SyncLock Answers
                 For Each A In Answers
